@@ -46,7 +46,7 @@ Public Class frmMainMenu
         End If
 
         Return New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & _
-                                "Data Source=" + strConnectionPath + "\db.kdb;" & _
+                                "Data Source=" + strConnectionPath + "/db.kdb;" & _
                                 "Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
 
     End Function
@@ -163,7 +163,7 @@ Public Class frmMainMenu
         Dim strID As String = "001campus"
 
         ' For slot 3 the three base paths end up as desc/s3desc.txt, url/s3url.txt and
-        ' thumbs/s3_thumb.jpg. The thumbnail is saved as spon\sponsor3_thumb.jpg and the row
+        ' thumbs/s3_thumb.jpg. The thumbnail is saved as spon/sponsor3_thumb.jpg and the row
         ' updated is SponID = 3.
         strtxtDescriptionPath = "http://sponsors.example/spon/" & strID & "/desc/"
         strtxtUrlPath = "http://sponsors.example/spon/" & strID & "/url/"
@@ -193,9 +193,9 @@ Public Class frmMainMenu
                     MessageBox.Show("Sponsor 0")
                 End If
 
-                ' Slot 0 goes straight to Process.Start and skips the http/https check in
-                ' OpenSponsorUrl. Nothing is cached for this slot.
-                Process.Start("http://sponsors.example/")
+                ' Slot 0 goes straight to Process.Start (xdg-open on Unix, as in OpenSponsorUrl) and
+                ' skips the http/https check in OpenSponsorUrl. Nothing is cached for this slot.
+                If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", "http://sponsors.example/") Else Process.Start("http://sponsors.example/")
 
             End If
 
@@ -224,7 +224,7 @@ Public Class frmMainMenu
                 ' The spon folder under the application directory must already exist. If it does
                 ' not, Save throws, and the URL is not opened and the row not updated.
                 ' LoadSavedSponsors later reads this same file name.
-                pbs1.Image.Save(strPath & "\spon\sponsor1_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs1.Image.Save(strPath & "/spon/sponsor1_thumb.jpg", Imaging.ImageFormat.Jpeg)
 
                 sponsorUrl_1 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_1)
@@ -258,7 +258,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s2url.txt")
                 pbs2.Load(strThumbImagePath & "s2_thumb.jpg")
-                pbs2.Image.Save(strPath & "\spon\sponsor2_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs2.Image.Save(strPath & "/spon/sponsor2_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_2 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_2)
 
@@ -285,7 +285,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s3url.txt")
                 pbs3.Load(strThumbImagePath & "s3_thumb.jpg")
-                pbs3.Image.Save(strPath & "\spon\sponsor3_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs3.Image.Save(strPath & "/spon/sponsor3_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_3 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_3)
 
@@ -311,7 +311,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s4url.txt")
                 pbs4.Load(strThumbImagePath & "s4_thumb.jpg")
-                pbs4.Image.Save(strPath & "\spon\sponsor4_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs4.Image.Save(strPath & "/spon/sponsor4_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_4 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_4)
 
@@ -337,7 +337,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s5url.txt")
                 pbs5.Load(strThumbImagePath & "s5_thumb.jpg")
-                pbs5.Image.Save(strPath & "\spon\sponsor5_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs5.Image.Save(strPath & "/spon/sponsor5_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_5 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_5)
 
@@ -364,7 +364,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s6url.txt")
                 pbs6.Load(strThumbImagePath & "s6_thumb.jpg")
-                pbs6.Image.Save(strPath & "\spon\sponsor6_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs6.Image.Save(strPath & "/spon/sponsor6_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_6 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_6)
 
@@ -391,7 +391,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s7url.txt")
                 pbs7.Load(strThumbImagePath & "s7_thumb.jpg")
-                pbs7.Image.Save(strPath & "\spon\sponsor7_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs7.Image.Save(strPath & "/spon/sponsor7_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_7 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_7)
 
@@ -417,7 +417,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s8url.txt")
                 pbs8.Load(strThumbImagePath & "s8_thumb.jpg")
-                pbs8.Image.Save(strPath & "\spon\sponsor8_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs8.Image.Save(strPath & "/spon/sponsor8_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_8 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_8)
 
@@ -443,7 +443,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s9url.txt")
                 pbs9.Load(strThumbImagePath & "s9_thumb.jpg")
-                pbs9.Image.Save(strPath & "\spon\sponsor9_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs9.Image.Save(strPath & "/spon/sponsor9_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_9 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_9)
 
@@ -469,7 +469,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s10url.txt")
                 pbs10.Load(strThumbImagePath & "s10_thumb.jpg")
-                pbs10.Image.Save(strPath & "\spon\sponsor10_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs10.Image.Save(strPath & "/spon/sponsor10_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_10 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_10)
 
@@ -494,7 +494,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s11url.txt")
                 pbs11.Load(strThumbImagePath & "s11_thumb.jpg")
-                pbs11.Image.Save(strPath & "\spon\sponsor11_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs11.Image.Save(strPath & "/spon/sponsor11_thumb.jpg", Imaging.ImageFormat.Jpeg)
 
                 sponsorUrl_11 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_11)
@@ -521,7 +521,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s12url.txt")
                 pbs12.Load(strThumbImagePath & "s12_thumb.jpg")
-                pbs12.Image.Save(strPath & "\spon\sponsor12_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs12.Image.Save(strPath & "/spon/sponsor12_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_12 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_12)
 
@@ -547,7 +547,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s13url.txt")
                 pbs13.Load(strThumbImagePath & "s13_thumb.jpg")
-                pbs13.Image.Save(strPath & "\spon\sponsor13_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs13.Image.Save(strPath & "/spon/sponsor13_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_13 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_13)
 
@@ -573,7 +573,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s14url.txt")
                 pbs14.Load(strThumbImagePath & "s14_thumb.jpg")
-                pbs14.Image.Save(strPath & "\spon\sponsor14_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs14.Image.Save(strPath & "/spon/sponsor14_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_14 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_14)
 
@@ -599,7 +599,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s15url.txt")
                 pbs15.Load(strThumbImagePath & "s15_thumb.jpg")
-                pbs15.Image.Save(strPath & "\spon\sponsor15_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs15.Image.Save(strPath & "/spon/sponsor15_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_15 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_15)
 
@@ -626,7 +626,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s16url.txt")
                 pbs16.Load(strThumbImagePath & "s16_thumb.jpg")
-                pbs16.Image.Save(strPath & "\spon\sponsor16_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs16.Image.Save(strPath & "/spon/sponsor16_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_16 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_16)
 
@@ -652,7 +652,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s17url.txt")
                 pbs17.Load(strThumbImagePath & "s17_thumb.jpg")
-                pbs17.Image.Save(strPath & "\spon\sponsor17_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs17.Image.Save(strPath & "/spon/sponsor17_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_17 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_17)
 
@@ -679,7 +679,7 @@ Public Class frmMainMenu
                 strSponsorDescription = strSponsorDescription.Replace("""", "ʺ")
                 strSponsorUrl = ObjWC.DownloadString(strtxtUrlPath & "s18url.txt")
                 pbs18.Load(strThumbImagePath & "s18_thumb.jpg")
-                pbs18.Image.Save(strPath & "\spon\sponsor18_thumb.jpg", Imaging.ImageFormat.Jpeg)
+                pbs18.Image.Save(strPath & "/spon/sponsor18_thumb.jpg", Imaging.ImageFormat.Jpeg)
                 sponsorUrl_18 = strSponsorUrl
                 OpenSponsorUrl(sponsorUrl_18)
 
@@ -745,94 +745,94 @@ Public Class frmMainMenu
             strDescription1 = CStr(table.Rows(0).Item(1))
             sponsorUrl_1 = CStr(table.Rows(0).Item(2))
             ToolTip1.SetToolTip(pbs1, strDescription1)
-            pbs1.Load(strPath & "\spon\sponsor1_thumb.jpg")
+            pbs1.Load(strPath & "/spon/sponsor1_thumb.jpg")
 
             strDescription2 = CStr(table.Rows(1).Item(1))
             sponsorUrl_2 = CStr(table.Rows(1).Item(2))
             ToolTip1.SetToolTip(pbs2, strDescription2)
-            pbs2.Load(strPath & "\spon\sponsor2_thumb.jpg")
+            pbs2.Load(strPath & "/spon/sponsor2_thumb.jpg")
 
             strDescription3 = CStr(table.Rows(2).Item(1))
             sponsorUrl_3 = CStr(table.Rows(2).Item(2))
             ToolTip1.SetToolTip(pbs3, strDescription3)
-            pbs3.Load(strPath & "\spon\sponsor3_thumb.jpg")
+            pbs3.Load(strPath & "/spon/sponsor3_thumb.jpg")
 
             strDescription4 = CStr(table.Rows(3).Item(1))
             sponsorUrl_4 = CStr(table.Rows(3).Item(2))
             ToolTip1.SetToolTip(pbs4, strDescription4)
-            pbs4.Load(strPath & "\spon\sponsor4_thumb.jpg")
+            pbs4.Load(strPath & "/spon/sponsor4_thumb.jpg")
 
             strDescription5 = CStr(table.Rows(4).Item(1))
             sponsorUrl_5 = CStr(table.Rows(4).Item(2))
             ToolTip1.SetToolTip(pbs5, strDescription5)
-            pbs5.Load(strPath & "\spon\sponsor5_thumb.jpg")
+            pbs5.Load(strPath & "/spon/sponsor5_thumb.jpg")
 
 
             strDescription6 = CStr(table.Rows(5).Item(1))
             sponsorUrl_6 = CStr(table.Rows(5).Item(2))
             ToolTip1.SetToolTip(pbs6, strDescription6)
-            pbs6.Load(strPath & "\spon\sponsor6_thumb.jpg")
+            pbs6.Load(strPath & "/spon/sponsor6_thumb.jpg")
 
             strDescription7 = CStr(table.Rows(6).Item(1))
             sponsorUrl_7 = CStr(table.Rows(6).Item(2))
             ToolTip1.SetToolTip(pbs7, strDescription7)
-            pbs7.Load(strPath & "\spon\sponsor7_thumb.jpg")
+            pbs7.Load(strPath & "/spon/sponsor7_thumb.jpg")
 
             strDescription8 = CStr(table.Rows(7).Item(1))
             sponsorUrl_8 = CStr(table.Rows(7).Item(2))
             ToolTip1.SetToolTip(pbs8, strDescription8)
-            pbs8.Load(strPath & "\spon\sponsor8_thumb.jpg")
+            pbs8.Load(strPath & "/spon/sponsor8_thumb.jpg")
 
             strDescription9 = CStr(table.Rows(8).Item(1))
             sponsorUrl_9 = CStr(table.Rows(8).Item(2))
             ToolTip1.SetToolTip(pbs9, strDescription9)
-            pbs9.Load(strPath & "\spon\sponsor9_thumb.jpg")
+            pbs9.Load(strPath & "/spon/sponsor9_thumb.jpg")
 
             strDescription10 = CStr(table.Rows(9).Item(1))
             sponsorUrl_10 = CStr(table.Rows(9).Item(2))
             ToolTip1.SetToolTip(pbs10, strDescription10)
-            pbs10.Load(strPath & "\spon\sponsor10_thumb.jpg")
+            pbs10.Load(strPath & "/spon/sponsor10_thumb.jpg")
 
 
             strDescription11 = CStr(table.Rows(10).Item(1))
             sponsorUrl_11 = CStr(table.Rows(10).Item(2))
             ToolTip1.SetToolTip(pbs11, strDescription11)
-            pbs11.Load(strPath & "\spon\sponsor11_thumb.jpg")
+            pbs11.Load(strPath & "/spon/sponsor11_thumb.jpg")
 
             strDescription12 = CStr(table.Rows(11).Item(1))
             sponsorUrl_12 = CStr(table.Rows(11).Item(2))
             ToolTip1.SetToolTip(pbs12, strDescription12)
-            pbs12.Load(strPath & "\spon\sponsor12_thumb.jpg")
+            pbs12.Load(strPath & "/spon/sponsor12_thumb.jpg")
 
             strDescription13 = CStr(table.Rows(12).Item(1))
             sponsorUrl_13 = CStr(table.Rows(12).Item(2))
             ToolTip1.SetToolTip(pbs13, strDescription13)
-            pbs13.Load(strPath & "\spon\sponsor13_thumb.jpg")
+            pbs13.Load(strPath & "/spon/sponsor13_thumb.jpg")
 
             strDescription14 = CStr(table.Rows(13).Item(1))
             sponsorUrl_14 = CStr(table.Rows(13).Item(2))
             ToolTip1.SetToolTip(pbs14, strDescription14)
-            pbs14.Load(strPath & "\spon\sponsor14_thumb.jpg")
+            pbs14.Load(strPath & "/spon/sponsor14_thumb.jpg")
 
             strDescription15 = CStr(table.Rows(14).Item(1))
             sponsorUrl_15 = CStr(table.Rows(14).Item(2))
             ToolTip1.SetToolTip(pbs15, strDescription15)
-            pbs15.Load(strPath & "\spon\sponsor15_thumb.jpg")
+            pbs15.Load(strPath & "/spon/sponsor15_thumb.jpg")
 
             strDescription16 = CStr(table.Rows(15).Item(1))
             sponsorUrl_16 = CStr(table.Rows(15).Item(2))
             ToolTip1.SetToolTip(pbs16, strDescription16)
-            pbs16.Load(strPath & "\spon\sponsor16_thumb.jpg")
+            pbs16.Load(strPath & "/spon/sponsor16_thumb.jpg")
 
             strDescription17 = CStr(table.Rows(16).Item(1))
             sponsorUrl_17 = CStr(table.Rows(16).Item(2))
             ToolTip1.SetToolTip(pbs17, strDescription17)
-            pbs17.Load(strPath & "\spon\sponsor17_thumb.jpg")
+            pbs17.Load(strPath & "/spon/sponsor17_thumb.jpg")
 
             strDescription18 = CStr(table.Rows(17).Item(1))
             sponsorUrl_18 = CStr(table.Rows(17).Item(2))
             ToolTip1.SetToolTip(pbs18, strDescription18)
-            pbs18.Load(strPath & "\spon\sponsor18_thumb.jpg")
+            pbs18.Load(strPath & "/spon/sponsor18_thumb.jpg")
 
         Catch ex As Exception
 
@@ -892,9 +892,10 @@ Public Class frmMainMenu
         ' file, before parsing.
         If Uri.TryCreate(url.Trim(), UriKind.Absolute, target) AndAlso _
            (target.Scheme = Uri.UriSchemeHttp OrElse target.Scheme = Uri.UriSchemeHttps) Then
-            ' Process.Start hands the address to the shell. Callers wrap this call in Try because
+            ' Process.Start hands the address to the shell; on Unix it goes to xdg-open, since Mono's
+            ' shell start throws for an address. Callers wrap this call in Try because
             ' it can throw when no program is registered for the address.
-            Process.Start(target.AbsoluteUri)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", target.AbsoluteUri) Else Process.Start(target.AbsoluteUri)
         End If
     End Sub
 #End Region
@@ -1004,9 +1005,9 @@ Public Class frmMainMenu
             strHTMLPath = strHTMLPath.Substring(0, Len(strHTMLPath) - 4)
         End If
 
-        ' The help page is expected at help\p000.html under the same application folder used for
+        ' The help page is expected at help/p000.html under the same application folder used for
         ' the database.
-        fhelp.wbrHelp.Navigate(strHTMLPath & "\help" & "\p000.html")
+        fhelp.wbrHelp.Navigate(strHTMLPath & "/help" & "/p000.html")
         fhelp.ShowDialog()
     End Sub
 

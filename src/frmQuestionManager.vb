@@ -15,7 +15,7 @@ Public Class frmQuestionManager
         If fname.EndsWith("\bin") Then
             fname = fname.Substring(0, Len(fname) - 4)
         End If
-        Return New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + fname & "\db.kdb" & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
+        Return New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + fname & "/db.kdb" & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
     End Function
     ''' <summary>
     ''' CallerFunction holds the name of the last user action. SetButtons, SetIOBoxes,
@@ -922,7 +922,7 @@ Public Class frmQuestionManager
                 ' update QNo to QNo-1
                 If btnFigure.Text <> "None" Then
                     ' Copied figures are named by QBankID, as written in btnSave_Click.
-                    My.Computer.FileSystem.DeleteFile("image" + "\" + CStr(currID) + ".jpg")
+                    My.Computer.FileSystem.DeleteFile("image" + "/" + CStr(currID) + ".jpg")
                 End If
                 TopID = GetTopicID(cboTopic.Text)
                 UpdateQNoAfterDelete(Deleted, TopID)
@@ -1009,7 +1009,7 @@ Public Class frmQuestionManager
                     MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                 ElseIf CallerFunction = "btnEdit_Click" Then
-                    ' Only this edit branch copies the chosen picture to image\<QBankID>.jpg,
+                    ' Only this edit branch copies the chosen picture to image/<QBankID>.jpg,
                     ' relative to the working directory, overwriting any earlier copy. The stored
                     ' Figure value then points at that copy. A path already equal to the copy is
                     ' left alone. The add branch stores the path exactly as chosen.
@@ -1019,11 +1019,11 @@ Public Class frmQuestionManager
                             IO.Directory.CreateDirectory(newdir)
                         End If
 
-                        Dim check As String = "image" + "\" + CStr(currID) + ".jpg"
+                        Dim check As String = "image" + "/" + CStr(currID) + ".jpg"
                         If txtFigurePath.Text <> check Then
                             My.Computer.FileSystem.CopyFile(txtFigurePath.Text, _
-                                "image" + "\" + CStr(currID) + ".jpg", True)
-                            txtFigurePath.Text = "image" + "\" + CStr(currID) + ".jpg"
+                                "image" + "/" + CStr(currID) + ".jpg", True)
+                            txtFigurePath.Text = "image" + "/" + CStr(currID) + ".jpg"
                         End If
                     End If
 
@@ -2006,7 +2006,7 @@ Public Class frmQuestionManager
         If fname.EndsWith("\bin") Then
             fname = fname.Substring(0, Len(fname) - 4)
         End If
-        frmHlp.wbrHelp.Navigate(fname + "\help\p000.html")
+        frmHlp.wbrHelp.Navigate(fname + "/help/p000.html")
 
         frmHlp.ShowDialog()
     End Sub

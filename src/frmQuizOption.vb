@@ -30,7 +30,7 @@ Public Class frmQuizOption
             pPath = pPath.Substring(0, Len(pPath) - 4)
         End If
         Return New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
-                                       pPath & "\db.kdb;Jet OLEDB:Database Password=YOUR_DATABASE_PASSWORD")
+                                       pPath & "/db.kdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
     End Function
     'Expression to get the subject ID.
     Private Function GetSubjectID(ByVal Subject As String) As Integer
@@ -469,7 +469,7 @@ Public Class frmQuizOption
         End If
         ' Uses the same bin-stripping rule as GetConnection, so the help folder sits beside
         ' db.kdb.
-        frm.wbrHelp.Navigate(pPath & "\help\p000.html")
+        frm.wbrHelp.Navigate(pPath & "/help/p000.html")
         frm.ShowDialog()
     End Sub
 End Class

@@ -52,7 +52,7 @@ Public Class frmReportOptions
         ' The Jet 4.0 OLE DB provider is available only to 32-bit processes, so the program must
         ' run as 32-bit to open this file.
         GetConnection = New System.Data.OleDb.OleDbConnection _
-            ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + folderPath + "\db.kdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
+            ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + folderPath + "/db.kdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
 
 
     End Function
@@ -1092,7 +1092,7 @@ Public Class frmReportOptions
         End If ' get location for file path
 
         ' The help page path depends on the same parent-of-bin rule as the database path.
-        newForm.wbrHelp.Navigate(folderPath + "\help\p000.html")
+        newForm.wbrHelp.Navigate(folderPath + "/help/p000.html")
 
         newForm.ShowDialog()
 

@@ -17,7 +17,7 @@ Public Class frmSubjectManager
             appPath = appPath.Substring(0, Len(appPath) - 4)
         End If
 
-        Return New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & appPath & "\db.kdb;Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER")
+        Return New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & appPath & "/db.kdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
     End Function
 
     ''' <summary>
@@ -517,7 +517,7 @@ Public Class frmSubjectManager
             appPath = appPath.Substring(0, Len(appPath) - 4)
         End If
 
-        frmHelpBox.wbrHelp.Navigate(appPath & "\help\p000.html")
+        frmHelpBox.wbrHelp.Navigate(appPath & "/help/p000.html")
         frmHelpBox.ShowDialog()
     End Sub
 

@@ -25,7 +25,7 @@ Public Class frmTopicManager
 
         Dim con As OleDbConnection
 
-        con = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dataPath & "\db.kdb" & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
+        con = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dataPath & "/db.kdb" & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
 
         Return con
     End Function
@@ -722,7 +722,7 @@ Public Class frmTopicManager
 
         ' Uses the same "\bin" stripping as GetConnection, so help and database share one base
         ' folder.
-        frmHelp.wbrHelp.Navigate(dataPath & "\help\p000.html")
+        frmHelp.wbrHelp.Navigate(dataPath & "/help/p000.html")
         frmHelp.ShowDialog()
     End Sub
 End Class
