@@ -37,6 +37,8 @@ Partial Class frmFigure
         Me.picFigure.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.picFigure.TabIndex = 0
         Me.picFigure.TabStop = False
+        ' Loads ImageLocation at once, so a missing file throws where the Question Manager catches it.
+        Me.picFigure.WaitOnLoad = True
         '
         'frmFigure
         '

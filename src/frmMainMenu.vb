@@ -910,6 +910,8 @@ Public Class frmMainMenu
         Dim fQuestion As New frmQuestionManager
         Me.Hide()
         fQuestion.ShowDialog(Me)
+        ' Each closed dialog is disposed: one left to Mono's finalizer takes the program down.
+        fQuestion.Dispose()
         Me.Show()
     End Sub
 
@@ -919,6 +921,7 @@ Public Class frmMainMenu
         Dim fQuizOption As New frmQuizOption
         Me.Hide()
         fQuizOption.ShowDialog(Me)
+        fQuizOption.Dispose()
         Me.Show()
     End Sub
 
@@ -928,6 +931,7 @@ Public Class frmMainMenu
         Dim FreportOptions As New frmReportOptions
         Me.Hide()
         FreportOptions.ShowDialog(Me)
+        FreportOptions.Dispose()
         Me.Show()
     End Sub
 
@@ -988,11 +992,13 @@ Public Class frmMainMenu
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         Dim fAbout = New frmAbout
         fAbout.ShowDialog(Me)
+        fAbout.Dispose()
     End Sub
 
     Private Sub mnuLicense_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLicense.Click
         Dim fLicense = New frmLicense
         fLicense.ShowDialog(Me)
+        fLicense.Dispose()
     End Sub
 
     Private Sub mnuUsingQuatelix_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUsingQuatelix.Click
@@ -1009,6 +1015,7 @@ Public Class frmMainMenu
         ' the database.
         fhelp.wbrHelp.Navigate(strHTMLPath & "/help" & "/p000.html")
         fhelp.ShowDialog()
+        fhelp.Dispose()
     End Sub
 
     ''' <summary>
@@ -1023,6 +1030,7 @@ Public Class frmMainMenu
                         , MessageBoxButtons.OK _
                         , MessageBoxIcon.Exclamation)
         frmuser.ShowDialog(Me)
+        frmuser.Dispose()
         ' Re-reading also refreshes lblBalance, which the next launch reads as the rotation
         ' counter.
         LoadData()
@@ -1034,6 +1042,7 @@ Public Class frmMainMenu
         Dim fMakePassword As New frmMakePassword
         Me.Hide()
         fMakePassword.ShowDialog(Me)
+        fMakePassword.Dispose()
         Me.Show()
     End Sub
 

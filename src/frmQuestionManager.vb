@@ -711,7 +711,9 @@ Public Class frmQuestionManager
     ''' </summary>
     Private Function SetIOBoxes(ByVal Caller As String)
         If Caller = "frmQuestionManager_Load" Then
-            cboSubject.Text = ""
+            ' Windows writes a picked item's text back after TextChanged has cleared it; Mono does
+            ' not, so the text of the selected subject is kept here.
+            If cboSubject.Text <> CStr(cboSubject.SelectedItem) Then cboSubject.Text = ""
             cboTopic.Text = ""
             cboTopic.Items.Clear()
             txtNo.Text = ""
@@ -874,7 +876,8 @@ Public Class frmQuestionManager
         Dim AFunction As String = "cboTopic_SelectedIndexChanged"
         SetButtons(AFunction)
         SetIOBoxes(AFunction)
-        cboTopic.Text = ""
+        ' Only typed text is wiped; a picked topic keeps its text, as on Windows (see SetIOBoxes).
+        If cboTopic.Text <> CStr(cboTopic.SelectedItem) Then cboTopic.Text = ""
     End Sub
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         CallerFunction = "btnAdd_Click"
@@ -1138,6 +1141,8 @@ Public Class frmQuestionManager
 
         Me.Hide()
         frmSubject.ShowDialog(Me)
+        ' Disposed once closed: a dialog left to Mono's finalizer takes the program down.
+        frmSubject.Dispose()
         Me.Show()
 
         CallerFunction = "frmQuestionManager_Load"
@@ -1162,6 +1167,7 @@ Public Class frmQuestionManager
         frmTopic.cboSubject.Text = cboSubject.Text
         Me.Hide()
         frmTopic.ShowDialog(Me)
+        frmTopic.Dispose()
         Me.Show()
 
         CallerFunction = "frmQuestionManager_Load"
@@ -2009,5 +2015,6 @@ Public Class frmQuestionManager
         frmHlp.wbrHelp.Navigate(fname + "/help/p000.html")
 
         frmHlp.ShowDialog()
+        frmHlp.Dispose()
     End Sub
 End Class

@@ -87,7 +87,6 @@ Partial Class frmQuiz
         '
         Me.lblTime.AutoSize = True
         Me.lblTime.BackColor = System.Drawing.SystemColors.Info
-        Me.lblTime.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblTime.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblTime.Location = New System.Drawing.Point(398, 84)
         Me.lblTime.Name = "lblTime"

@@ -15,8 +15,6 @@ Public Class frmQuiz
     Private currIndex As Integer
     'Seconds left for the question on screen.
     Private secondsLeft As Integer
-    'Set once the quiz has been marked; Next and the timer then do nothing.
-    Private quizFinished As Boolean
 
     'Expression to get the database connection.
     Private Function GetConnection() As OleDbConnection
@@ -28,19 +26,6 @@ Public Class frmQuiz
         End If
         Return New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
                                        pPath & "/db.kdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
-    End Function
-    'Null-safe reading of a column.
-    Private Function ToText(ByVal value As Object) As String
-        If IsDBNull(value) OrElse value Is Nothing Then
-            Return ""
-        End If
-        Return CStr(value)
-    End Function
-    Private Function ToNumber(ByVal value As Object) As Integer
-        If IsDBNull(value) OrElse value Is Nothing Then
-            Return 0
-        End If
-        Return CInt(value)
     End Function
     'Expression to show the subject and topic of the quiz.
     Private Sub LoadQuizInfo()
@@ -54,8 +39,8 @@ Public Class frmQuiz
                 pDbAdapter.Fill(pDbDataSet, "QuizInfo")
                 Dim pDbTable As DataTable = pDbDataSet.Tables(0)
                 If pDbTable.Rows.Count <> 0 Then
-                    lblSubject.Text = "Subject: " & ToText(pDbTable.Rows(0).Item(2))
-                    lblTopic.Text = "Topic: " & ToText(pDbTable.Rows(0).Item(1))
+                    lblSubject.Text = "Subject: " & pDbTable.Rows(0).Item(2)
+                    lblTopic.Text = "Topic: " & pDbTable.Rows(0).Item(1)
                 End If
             Catch ex As Exception
                 MessageBox.Show("Exception: LoadQuizInfo.", "Error!", _
@@ -99,12 +84,11 @@ Public Class frmQuiz
         Dim row As DataRow = quizTable.Rows(index)
         currIndex = index
         lblQuestionNo.Text = "Question " & (index + 1) & " of " & quizTable.Rows.Count
-        lblLevel.Text = "Level " & ToText(row.Item(5))
-        txtQuestion.Text = ToText(row.Item(1))
+        lblLevel.Text = "Level " & row.Item(5)
+        txtQuestion.Text = row.Item(1)
         txtAnswer.Text = ""
-        Dim figurePath As String = ToText(row.Item(9))
-        btnFigure.Enabled = (figurePath <> "" And figurePath <> "None")
-        secondsLeft = ToNumber(row.Item(7)) * 60
+        btnFigure.Enabled = (row.Item(9) <> "None")
+        secondsLeft = row.Item(7) * 60
         ShowTime()
         Me.ActiveControl = txtAnswer
         tmrCountdown.Start()
@@ -120,7 +104,7 @@ Public Class frmQuiz
         Dim pDbConnection As OleDbConnection = GetConnection()
         Try
             pDbConnection.Open()
-            Dim SQLString As String = "UPDATE Quiz SET YourAnswer = ? WHERE QBankID = " & ToNumber(row.Item(0))
+            Dim SQLString As String = "UPDATE Quiz SET YourAnswer = ? WHERE QBankID = " & row.Item(0)
             Dim cmd As New OleDbCommand(SQLString, pDbConnection)
             cmd.Parameters.AddWithValue("?", pAnswer)
             cmd.ExecuteNonQuery()
@@ -135,7 +119,7 @@ Public Class frmQuiz
     End Sub
     'An answer is right when it equals the answer ignoring case and surrounding spaces.
     Private Function IsRight(ByVal row As DataRow) As Boolean
-        Return String.Compare(ToText(row.Item(8)).Trim(), ToText(row.Item(2)).Trim(), True) = 0
+        Return String.Compare(CStr(row.Item(8)).Trim(), CStr(row.Item(2)).Trim(), True) = 0
     End Function
     'Expression for the mark out of 10: 2 for each right answer.
     Private Function MarkQuiz() As Integer
@@ -153,7 +137,7 @@ Public Class frmQuiz
         Try
             pDbConnection.Open()
             For Each row As DataRow In quizTable.Rows
-                Dim SQLString As String = "UPDATE QuestionBank SET Attempted = Attempted + 1 WHERE QBankID = " & ToNumber(row.Item(0))
+                Dim SQLString As String = "UPDATE QuestionBank SET Attempted = Attempted + 1 WHERE QBankID = " & row.Item(0)
                 Dim cmd As New OleDbCommand(SQLString, pDbConnection)
                 cmd.ExecuteNonQuery()
             Next
@@ -178,19 +162,13 @@ Public Class frmQuiz
             pDbAdapter = New OleDbDataAdapter("SELECT * FROM Topic WHERE TopicID = " & TopicID, pDbConnection)
             Try
                 pDbAdapter.Fill(pDbDataSet, "Topic")
-                Dim pDbTable As DataTable = pDbDataSet.Tables(0)
-                If pDbTable.Rows.Count = 0 Then
-                    MessageBox.Show("The topic of this quiz does not exist. Please check.", _
-                                    "Attention!", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Exit Sub
-                End If
-                Dim topicRow As DataRow = pDbTable.Rows(0)
+                Dim topicRow As DataRow = pDbDataSet.Tables(0).Rows(0)
                 ' Columns 3 to 8: Attempts, Score1 ... Score5.
-                Dim attempts As Integer = ToNumber(topicRow.Item(3)) + 1
+                Dim attempts As Integer = topicRow.Item(3) + 1
                 Dim scores(4) As Integer
                 scores(0) = Mark
                 For i As Integer = 1 To 4
-                    scores(i) = ToNumber(topicRow.Item(3 + i))
+                    scores(i) = topicRow.Item(3 + i)
                 Next
                 Dim taken As Integer = Math.Min(attempts, 5)
                 Dim total As Integer = 0
@@ -225,9 +203,9 @@ Public Class frmQuiz
         Dim text As New System.Text.StringBuilder
         For i As Integer = 0 To quizTable.Rows.Count - 1
             Dim row As DataRow = quizTable.Rows(i)
-            text.Append((i + 1) & ". " & ToText(row.Item(1)) & vbCrLf)
-            text.Append("    Your answer: " & ToText(row.Item(8)) & vbCrLf)
-            text.Append("    Right answer: " & ToText(row.Item(2)) & vbCrLf)
+            text.Append((i + 1) & ". " & row.Item(1) & vbCrLf)
+            text.Append("    Your answer: " & row.Item(8) & vbCrLf)
+            text.Append("    Right answer: " & row.Item(2) & vbCrLf)
             If IsRight(row) Then
                 text.Append("    Right" & vbCrLf & vbCrLf)
             Else
@@ -239,21 +217,17 @@ Public Class frmQuiz
     End Sub
     'Expression to mark the quiz and record it, after the last question.
     Private Sub FinishQuiz()
-        quizFinished = True
         tmrCountdown.Stop()
         btnNext.Enabled = False
         btnFigure.Enabled = False
         txtAnswer.ReadOnly = True
         Dim mark As Integer = MarkQuiz()
         UpdateAttempted()
-        UpdateTopicScores(ToNumber(quizTable.Rows(0).Item(3)), mark)
+        UpdateTopicScores(quizTable.Rows(0).Item(3), mark)
         ShowResults(mark)
     End Sub
     'Expression to store the answer and move on; after the last question the quiz is marked.
     Private Sub NextQuestion()
-        If quizFinished Then
-            Exit Sub
-        End If
         tmrCountdown.Stop()
         SaveAnswer()
         If currIndex + 1 < quizTable.Rows.Count Then
@@ -267,15 +241,7 @@ Public Class frmQuiz
         Me.Text = "Quiz - " & frmMainMenu.Text
         LoadQuizInfo()
         LoadQuiz()
-        If quizTable Is Nothing OrElse quizTable.Rows.Count = 0 Then
-            quizFinished = True
-            btnNext.Enabled = False
-            btnFigure.Enabled = False
-            MessageBox.Show("No questions for this quiz. Please check.", _
-                            "Attention!", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        Else
-            ShowQuestion(0)
-        End If
+        ShowQuestion(0)
     End Sub
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
@@ -294,7 +260,7 @@ Public Class frmQuiz
     End Sub
 
     Private Sub btnFigure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFigure.Click
-        frmFigure.picFigure.ImageLocation = ToText(quizTable.Rows(currIndex).Item(9))
+        frmFigure.picFigure.ImageLocation = quizTable.Rows(currIndex).Item(9)
         frmFigure.Show()
     End Sub
 
@@ -321,5 +287,6 @@ Public Class frmQuiz
         End If
         frm.wbrHelp.Navigate(pPath & "/help/p000.html")
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class

@@ -255,7 +255,9 @@ Public Class frmQuizOption
     Private Function SetIOBoxes(ByVal Caller As String)
         ' An unknown caller name leaves both boxes unchanged.
         If Caller = "frmQuizOption_Load" Then
-            cboSubject.Text = ""
+            ' Windows writes a picked item's text back after TextChanged has cleared it; Mono does
+            ' not, so the text of the selected subject is kept here.
+            If cboSubject.Text <> CStr(cboSubject.SelectedItem) Then cboSubject.Text = ""
             cboTopic.Enabled = False
         ElseIf Caller = "cboSubject_SelectedIndexChanged" Then
             cboTopic.Enabled = True
@@ -420,8 +422,11 @@ Public Class frmQuizOption
         SaveQuizQuestion(5)
         SaveQuizInfo()
         frm.ShowDialog(Me)
-        ' Runs only after the modal quiz form closes, and ends this screen.
-        Me.Dispose()
+        frm.Dispose()
+        ' Runs only after the modal quiz form closes, and ends this screen. Close, not Dispose:
+        ' under Mono, disposing this modal screen inside its own ShowDialog left the main menu
+        ' disabled.
+        Me.Close()
     End Sub
 
     Private Sub cboTopic_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTopic.SelectedIndexChanged
@@ -453,7 +458,8 @@ Public Class frmQuizOption
     End Sub
 
     Private Sub cboTopic_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTopic.TextChanged
-        cboTopic.Text = ""
+        ' Only typed text is wiped; a picked topic keeps its text, as on Windows (see SetIOBoxes).
+        If cboTopic.Text <> CStr(cboTopic.SelectedItem) Then cboTopic.Text = ""
         ' Every change to the topic text disables Start. Only the selection path with five or more
         ' questions enables it again.
         btnStart.Enabled = False
@@ -471,5 +477,6 @@ Public Class frmQuizOption
         ' db.kdb.
         frm.wbrHelp.Navigate(pPath & "/help/p000.html")
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class

@@ -1095,6 +1095,7 @@ Public Class frmReportOptions
         newForm.wbrHelp.Navigate(folderPath + "/help/p000.html")
 
         newForm.ShowDialog()
+        newForm.Dispose()
 
     End Sub
 

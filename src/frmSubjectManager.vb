@@ -519,6 +519,7 @@ Public Class frmSubjectManager
 
         frmHelpBox.wbrHelp.Navigate(appPath & "/help/p000.html")
         frmHelpBox.ShowDialog()
+        frmHelpBox.Dispose()
     End Sub
 
 End Class

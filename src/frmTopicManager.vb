@@ -246,6 +246,8 @@ Public Class frmTopicManager
                     ' whole subject.
                     If txtTopic.Text = txtParseTName.Text And txtParseTName.Text <> "" Then
                         txtNo.Text = dt.Rows(0)(12)
+                        ' Its number before editing, which UpdateTNo reads; no grid pick sets it here.
+                        InitialTNo = dt.Rows(0)(12)
                         txtParseTID.Text = ""
                         txtParseTName.Text = ""
                     End If
@@ -724,5 +726,6 @@ Public Class frmTopicManager
         ' folder.
         frmHelp.wbrHelp.Navigate(dataPath & "/help/p000.html")
         frmHelp.ShowDialog()
+        frmHelp.Dispose()
     End Sub
 End Class

@@ -28,12 +28,15 @@ Public Module UI
     Private Sub StartHost()
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
-                                host = New Form()
-                                Dim handle = host.Handle
-                                Dim timer As New System.Windows.Forms.Timer() With {.Interval = 50}
-                                AddHandler timer.Tick, AddressOf Answer
-                                timer.Start()
-                                ready.Set()
+                                Try
+                                    host = New Form()
+                                    Dim handle = host.Handle
+                                    Dim timer As New System.Windows.Forms.Timer() With {.Interval = 50}
+                                    AddHandler timer.Tick, AddressOf Answer
+                                    timer.Start()
+                                Finally
+                                    ready.Set()
+                                End Try
                                 Application.Run()
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
@@ -54,7 +57,9 @@ Public Module UI
                         Catch ex As Exception
                             failure = ex
                         Finally
-                            For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                            ' Closed dialogs too: one left to Mono's finalizer fails the run at exit.
+                            handled.AddRange(Application.OpenForms.Cast(Of Form)())
+                            For Each f As Form In handled
                                 If f IsNot host Then f.Dispose()
                             Next
                         End Try
@@ -62,9 +67,10 @@ Public Module UI
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
-    ''' <summary>When a form of type T is shown (modal or not), act on it once.</summary>
+    ''' <summary>When a form of type T is shown (modal or not), act on it once; the newest such
+    ''' action acts first.</summary>
     Public Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
-        handlers.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) action(DirectCast(f, T))))
+        handlers.Insert(0, New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) action(DirectCast(f, T))))
     End Sub
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
@@ -78,7 +84,10 @@ Public Module UI
                 For Each h In handlers
                     If h.Key.IsInstanceOfType(f) Then
                         handled.Add(f)
-                        h.Value.Invoke(f)
+                        ' Posted, not run in this Tick: Mono's timer does not tick again while its
+                        ' handler runs, and the action may raise message boxes of its own.
+                        Dim act = h.Value, shown = f
+                        host.BeginInvoke(Sub() act.Invoke(shown))
                         Exit For
                     End If
                 Next
