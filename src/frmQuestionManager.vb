@@ -1388,6 +1388,9 @@ Public Class frmQuestionManager
         ' Printing uses the settings last chosen under Options; until then the dialog's defaults
         ' apply.
         PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+        ' Mono's preview leaves its own controller on the document, so a print after a preview would
+        ' only make preview pages; printing takes the printer's controller back.
+        PrintDocument1.PrintController = New StandardPrintController()
         PrintDocument1.Print()
     End Sub
     Private Sub txtNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNo.KeyPress
@@ -1450,6 +1453,10 @@ Public Class frmQuestionManager
     Private i As Integer = 0
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono's printing places text in points, ignoring the page unit (1/100 inch) that lines
+        ' follow, so text falls outside its boxes and is clipped away; points scaled by 0.72 fit both.
+        ' Mono hands the same Graphics to every page, hence the reset.
+        If Not PrintDocument1.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.PageUnit = GraphicsUnit.Point : e.Graphics.ResetTransform() : e.Graphics.ScaleTransform(0.72!, 0.72!)
 
         Dim fontCaption, fontHeader, fontDetail As Font  'Font to be used for printing
         Dim xPos As Single = e.MarginBounds.Left    'MarginBounds property gives the area of the page 

@@ -280,7 +280,9 @@ Public Class frmReportOptions
 
     Private Sub cboSubject_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboSubject.TextChanged
 
-        cboSubject.Text = ""
+        ' Typed text is cleared, so only a subject from the list is taken. Mono raises TextChanged
+        ' for a pick from the list too, before SelectedIndexChanged, so a picked name is kept.
+        If cboSubject.Text <> CStr(cboSubject.SelectedItem) Then cboSubject.Text = ""
         btnPrintReport.Enabled = False
 
     End Sub
@@ -290,6 +292,9 @@ Public Class frmReportOptions
         ' These are the settings chosen through Options. If Options was never opened, the dialog's
         ' default printer settings are used.
         PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+        ' Mono's preview leaves its own controller on the document, so a print after a preview would
+        ' only make preview pages; printing takes the printer's controller back.
+        PrintDocument1.PrintController = New StandardPrintController()
         PrintDocument1.Print()
 
     End Sub
@@ -323,6 +328,11 @@ Public Class frmReportOptions
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+
+        ' Mono's printing places text in points, ignoring the page unit (1/100 inch) that lines
+        ' follow, so text falls outside its boxes and is clipped away; points scaled by 0.72 fit both.
+        ' Mono hands the same Graphics to every page, hence the reset.
+        If Not PrintDocument1.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.PageUnit = GraphicsUnit.Point : e.Graphics.ResetTransform() : e.Graphics.ScaleTransform(0.72!, 0.72!)
 
 #Region "Constant and Variable Declarations"
         Const colPadding As Single = 200
