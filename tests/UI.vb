@@ -14,6 +14,7 @@ Public Module UI
     Private host As Form
     Private ReadOnly handlers As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     Private ReadOnly handled As New List(Of Form)
+    Private handlerFailure As Exception
     ''' <summary>Texts of the message boxes shown, in order.</summary>
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>Answers for the next message boxes; OK when empty.</summary>
@@ -51,11 +52,12 @@ Public Module UI
         Dim failure As Exception = Nothing
         host.Invoke(Sub()
                         FreshDatabase()
-                        Messages.Clear() : Answers.Clear() : handlers.Clear() : handled.Clear()
+                        Messages.Clear() : Answers.Clear() : handlers.Clear() : handled.Clear() : handlerFailure = Nothing
                         Try
                             body()
+                            failure = handlerFailure
                         Catch ex As Exception
-                            failure = ex
+                            failure = If(handlerFailure, ex)
                         Finally
                             ' Closed dialogs too: one left to Mono's finalizer fails the run at exit.
                             handled.AddRange(Application.OpenForms.Cast(Of Form)())
@@ -87,7 +89,15 @@ Public Module UI
                         ' Posted, not run in this Tick: Mono's timer does not tick again while its
                         ' handler runs, and the action may raise message boxes of its own.
                         Dim act = h.Value, shown = f
-                        host.BeginInvoke(Sub() act.Invoke(shown))
+                        host.BeginInvoke(Sub()
+                                             Try
+                                                 act.Invoke(shown)
+                                             Catch ex As Exception
+                                                 ' Closed, else the dialog waits for ever.
+                                                 If handlerFailure Is Nothing Then handlerFailure = ex
+                                                 shown.Close()
+                                             End Try
+                                         End Sub)
                         Exit For
                     End If
                 Next
