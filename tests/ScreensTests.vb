@@ -21,8 +21,7 @@ Public Class ScreensTests
     ''' <summary>Clicks, lets act work the dialog of type T that the click shows, and disposes the
     ''' dialog once it has closed: a closed dialog is not disposed, and at exit Mono's finalizers
     ''' fail the run on a dialog, or a message box it owned, whose owner is gone. Returns whether
-    ''' the program had disposed it already. UI.WhenShown uses the first handler of a type for the
-    ''' whole test, so every handler acts through the latest act.</summary>
+    ''' the program had disposed it already.</summary>
     Private Shared Function Dialog(Of T As Form)(ByVal click As Action, ByVal act As Action(Of T)) As Boolean
         acting = Sub(f) act(DirectCast(f, T))
         lastShown = Nothing
