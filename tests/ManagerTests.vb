@@ -23,23 +23,13 @@ Public Class ManagerTests
         Return qm
     End Function
 
-    ''' <summary>Clicks a button that opens a modal form of type T, acts on that form, closes it.
-    ''' A closed modal form is not disposed, and one left to the finalizer fails under Mono.</summary>
+    ''' <summary>Clicks a button that opens a modal form of type T, acts on that form, closes it.</summary>
     Private Shared Sub InDialog(Of T As Form)(button As Button, act As Action(Of T))
-        Dim failure As Exception = Nothing, shown As Form = Nothing
         UI.WhenShown(Of T)(Sub(f)
-                               shown = f
-                               Try
-                                   act(f)
-                               Catch ex As Exception
-                                   failure = ex
-                               Finally
-                                   f.Close()
-                               End Try
+                               act(f)
+                               f.Close()
                            End Sub)
         button.PerformClick()
-        shown?.Dispose()
-        If failure IsNot Nothing Then Throw failure
     End Sub
 
     ''' <summary>Answers the next OpenFileDialog with a file. Under Mono the dialog is a modal form

@@ -15,24 +15,17 @@ Public Class ScreensTests
         Return f
     End Function
 
-    Private Shared acting As Action(Of Form)
-    Private Shared lastShown As Form
-
-    ''' <summary>Clicks, lets act work the dialog of type T that the click shows, and disposes the
-    ''' dialog once it has closed: a closed dialog is not disposed, and at exit Mono's finalizers
-    ''' fail the run on a dialog, or a message box it owned, whose owner is gone. Returns whether
-    ''' the program had disposed it already.</summary>
+    ''' <summary>Clicks, lets act work the dialog of type T that the click shows, and returns
+    ''' whether the program disposed the dialog once it had closed.</summary>
     Private Shared Function Dialog(Of T As Form)(ByVal click As Action, ByVal act As Action(Of T)) As Boolean
-        acting = Sub(f) act(DirectCast(f, T))
-        lastShown = Nothing
+        Dim opened As Form = Nothing
         UI.WhenShown(Of T)(Sub(f)
-                               lastShown = f
-                               acting(f)
+                               opened = f
+                               act(f)
                            End Sub)
         click()
-        Assert.NotNull(lastShown)
-        Dialog = lastShown.IsDisposed
-        lastShown.Dispose()
+        Assert.NotNull(opened)
+        Return opened.IsDisposed
     End Function
 
     <Fact>
