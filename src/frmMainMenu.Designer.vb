@@ -223,6 +223,7 @@ Partial Class frmMainMenu
         'ToolTip1
         '
         Me.ToolTip1.AutomaticDelay = 0
+        Me.ToolTip1.AutoPopDelay = 5000
         Me.ToolTip1.UseAnimation = False
         Me.ToolTip1.UseFading = False
         '
@@ -401,7 +402,6 @@ Partial Class frmMainMenu
         Me.pbs1.BackColor = System.Drawing.Color.White
         Me.pbs1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.pbs1.ErrorImage = Nothing
-        Me.pbs1.ImageLocation = "http://sponsors.example/s1.jpg"
         Me.pbs1.Location = New System.Drawing.Point(3, 28)
         Me.pbs1.Name = "pbs1"
         Me.pbs1.Size = New System.Drawing.Size(100, 50)

@@ -31,9 +31,9 @@ Public Class frmQuestionManager
     Private InitialQNo As Integer
 
     ''' <summary>
-    ''' Looks up the topic by cboTopic.Text; the Topic argument only names the table filled in the
-    ''' DataSet. Returns column 0 of the first match. When no row matches or the query fails, a
-    ''' message is shown and the function falls through to return 0.
+    ''' Looks up the topic by cboTopic.Text in the subject of cboSubject.Text; the Topic argument
+    ''' only names the table filled in the DataSet. Returns column 0 of the first match. When no
+    ''' row matches or the query fails, a message is shown and the function falls through to return 0.
     ''' </summary>
     Private Function GetTopicID(ByVal Topic As String) As Integer
         Dim cnPersonData As OleDbConnection = GetConnection()
@@ -44,10 +44,11 @@ Public Class frmQuestionManager
             Dim dsPersonData As New DataSet
             Dim tblPersonData As DataTable
 
-            strSQL = "SELECT * FROM Topic WHERE TopicName = ?"
+            strSQL = "SELECT * FROM Topic WHERE TopicName = ? AND SubjectID IN (SELECT SubjectID FROM Subject WHERE SubjectName = ?)"
 
             daPersonData = New OleDbDataAdapter(strSQL, cnPersonData)
             daPersonData.SelectCommand.Parameters.AddWithValue("@TopicName", cboTopic.Text)
+            daPersonData.SelectCommand.Parameters.AddWithValue("@SubjectName", cboSubject.Text)
 
             Try
                 daPersonData.Fill(dsPersonData, Topic)
@@ -902,8 +903,8 @@ Public Class frmQuestionManager
         End If
     End Sub
     ''' <summary>
-    ''' The order is: delete the row, then its figure copy, then shift the later numbers down. A
-    ''' failing file delete jumps to the Catch, so the shift is skipped.
+    ''' The order is: delete the row, then its figure copy where there is one, then shift the later
+    ''' numbers down and recount the topic's levels.
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim cnStockData As OleDbConnection = GetConnection()
@@ -923,12 +924,16 @@ Public Class frmQuestionManager
 
                 ' When Q selected previously(indicate by QNo=N) is deleted, other Qs with QNo N+1 onwards
                 ' update QNo to QNo-1
-                If btnFigure.Text <> "None" Then
-                    ' Copied figures are named by QBankID, as written in btnSave_Click.
+                If btnFigure.Text <> "None" AndAlso IO.File.Exists("image" + "/" + CStr(currID) + ".jpg") Then
+                    ' Copied figures are named by QBankID, as written in btnSave_Click; a figure
+                    ' chosen on Add has no copy.
                     My.Computer.FileSystem.DeleteFile("image" + "/" + CStr(currID) + ".jpg")
                 End If
                 TopID = GetTopicID(cboTopic.Text)
                 UpdateQNoAfterDelete(Deleted, TopID)
+                strSQL = "UPDATE Topic SET Level1 = " & CInt(UpdateTotalItemAccordLevel1(TopID)) & ", Level2 = " & CInt(UpdateTotalItemAccordLevel2(TopID)) & " WHERE TopicID = " & TopID
+                daStockData.DeleteCommand = New OleDbCommand(strSQL, cnStockData)
+                daStockData.DeleteCommand.ExecuteNonQuery()
                 MessageBox.Show("Question deleted.", "Successful", _
                 MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -2008,6 +2013,8 @@ Public Class frmQuestionManager
     End Sub
     Private Sub btnPrintOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintOptions.Click
         PrintDialog1.ShowDialog()
+        ' On OK Mono's print dialog wraps the document's controller, and the preview would keep it.
+        PrintDocument1.PrintController = New StandardPrintController()
     End Sub
     Private Sub UsingQUATELIXToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsingQUATELIXToolStripMenuItem.Click
         ' Need to do directory normalization because GetExecutablePath

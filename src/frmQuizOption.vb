@@ -78,11 +78,12 @@ Public Class frmQuizOption
             Dim pDbAdapter As OleDbDataAdapter
             Dim pDbTable As DataTable
             Dim pDbDataSet As New DataSet
-            Dim SQLString As String = "SELECT * FROM Topic WHERE TopicName = ?"
+            Dim SQLString As String = "SELECT * FROM Topic WHERE TopicName = ? AND SubjectID IN (SELECT SubjectID FROM Subject WHERE SubjectName = ?)"
             pDbAdapter = New OleDb.OleDbDataAdapter(SQLString, pDbConnection)
-            ' The filter value comes from cboTopic.Text. The Topic argument only names the table
-            ' inside the data set.
+            ' The filter values come from cboTopic.Text and cboSubject.Text. The Topic
+            ' argument only names the table inside the data set.
             pDbAdapter.SelectCommand.Parameters.AddWithValue("?", cboTopic.Text)
+            pDbAdapter.SelectCommand.Parameters.AddWithValue("?", cboSubject.Text)
             Try
                 pDbAdapter.Fill(pDbDataSet, Topic)
                 pDbTable = pDbDataSet.Tables(0)

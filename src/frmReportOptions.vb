@@ -302,6 +302,8 @@ Public Class frmReportOptions
     Private Sub btnOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOptions.Click
 
         PrintDialog1.ShowDialog()
+        ' On OK Mono's print dialog wraps the document's controller, and the preview would keep it.
+        PrintDocument1.PrintController = New StandardPrintController()
 
     End Sub
 
@@ -990,7 +992,8 @@ Public Class frmReportOptions
 
                 ' The score is the sum of the topic averages over ten times the topic count. For
                 ' example, averages 7, 8 and 9 over three topics give 24 / 30 * 100 = 80. In VB
-                ' "/" divides as floating point, so the integer operands are not truncated.
+                ' "/" divides as floating point, so the integer operands are not truncated; the
+                ' percent printed is rounded to a whole number, away from zero.
                 If printonce4 = 1 Then
                     texterRect.Width = 200
                     texterRect.X = xPos + 5
@@ -1016,7 +1019,7 @@ Public Class frmReportOptions
                     Else
 
                         ' Print string with wordwrap
-                        e.Graphics.DrawString("Score: " & CType(((TotalAverage) / (iLoadQuestionEnd * 10)) * 100, String) & "%", New Font("Arial", 16), Brushes.Black, _
+                        e.Graphics.DrawString("Score: " & CType(Math.Round(((TotalAverage) / (iLoadQuestionEnd * 10)) * 100, MidpointRounding.AwayFromZero), String) & "%", New Font("Arial", 16), Brushes.Black, _
                                               texterRect, strFormat)
 
                         texterRect.Width = 200

@@ -193,7 +193,7 @@ Public Class frmSubjectManager
     End Function
 
     ''' <summary>
-    ''' Deletes the image file of every question of the subject that has a figure; the question rows
+    ''' Deletes the image copy of every question of the subject that has a figure; the question rows
     ''' themselves are left for the caller.
     ''' </summary>
     Private Function Delete_Images(ByVal SubjectID As Integer)
@@ -222,11 +222,10 @@ Public Class frmSubjectManager
                     Dim ImagePath As String = ""
 
                     For i = 0 To objDataTable.Rows.Count - 1
-                        ' Column 8 is taken by position from SELECT *, so the QuestionBank column
-                        ' order must keep the image path in that slot. A failing DeleteFile ends
-                        ' the loop, and later files in the table are left on disk.
-                        ImagePath = objDataTable.Rows(i).Item(8)
-                        My.Computer.FileSystem.DeleteFile(ImagePath)
+                        ' Only the program's own copy image/<QBankID>.jpg is deleted, where it is
+                        ' there; column 0 is the QBankID. A figure chosen on Add is the user's file.
+                        ImagePath = "image" + "/" + CStr(objDataTable.Rows(i).Item(0)) + ".jpg"
+                        If IO.File.Exists(ImagePath) Then My.Computer.FileSystem.DeleteFile(ImagePath)
                     Next
                 End If
             Catch e1 As Exception

@@ -321,12 +321,11 @@ Public Class frmTopicManager
                     i = 0
                     FigPath = ""
                     Do Until i = dt.Rows.Count
-                        ' Column index 8 of each QuestionBank row is taken as the file path. If
-                        ' one DeleteFile throws, the loop ends in the Catch and later files stay
-                        ' on disk.
-                        FigPath = dt.Rows(i)(8)
+                        ' Only the program's own copy image/<QBankID>.jpg is deleted, where it is
+                        ' there; column 0 is the QBankID. A figure chosen on Add is the user's file.
+                        FigPath = "image" + "/" + CStr(dt.Rows(i)(0)) + ".jpg"
 
-                        My.Computer.FileSystem.DeleteFile(FigPath)
+                        If IO.File.Exists(FigPath) Then My.Computer.FileSystem.DeleteFile(FigPath)
 
                         i = i + 1
                     Loop

@@ -70,6 +70,7 @@ Public Class MainMenuTests
                    UI.Exec("UPDATE UserT SET UserName = 'Aina Rahman', MatricID = 'B031' WHERE ID = 1")
                    Dim menu = QUATELIX.My.MyProject.Forms.frmMainMenu
                    menu.Show()
+                   UI.Pump(1000) ' any late load of a box's picture lands
                    Assert.Equal("Aina Rahman", menu.lblUser.Text)
                    Assert.Equal("B031", menu.lblID.Text)
                    Assert.Equal("Licensed to:" & vbCrLf & "QUATELIX Institute", menu.lblInstitution.Text.Replace(vbLf, vbCrLf).Replace(vbCr & vbCrLf, vbCrLf))
@@ -77,6 +78,19 @@ Public Class MainMenuTests
                    Assert.NotNull(menu.pbs18.Image)
                    Assert.Equal("Sponsor 18", menu.ToolTip1.GetToolTip(menu.pbs18))
                    Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RestingOnASponsorBoxShowsItsTip()
+        UI.Run(Sub()
+                   Dim m = Menu(5)
+                   m.ToolTip1.ShowAlways = True ' Xvfb has no window manager to make the menu the active form
+                   Cursor.Position = m.pbs5.PointToScreen(New Point(5, 5))
+                   UI.Pump(1000)
+                   Dim tip = CType(GetType(ToolTip).GetField("tooltip_window", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m.ToolTip1), Control)
+                   Assert.True(tip.Visible)
+                   Assert.Equal("Sponsor 5", tip.Text)
                End Sub)
     End Sub
 

@@ -178,6 +178,36 @@ Public Class ManagerTests
                    Assert.Equal("Total questions : 2", qm.dgdQBank.CaptionText)
                    Assert.Equal({"1 1", "3 2"}, Column("SELECT QBankID || ' ' || QNo FROM QuestionBank WHERE TopicID = 1 ORDER BY QNo"))
                    Assert.False(File.Exists("image/2.jpg"))
+                   Assert.Equal({"2 0"}, Column("SELECT Level1 || ' ' || Level2 FROM Topic WHERE TopicID = 1"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAQuestionWhoseFigureHasNoCopyStillClosesTheGap()
+        UI.Run(Sub()
+                   Seed()
+                   UI.Exec("UPDATE QuestionBank SET Figure = '/tmp/chosen-on-add.jpg' WHERE QBankID = 2")
+                   Dim qm = OpenQM("Physics", "Forces")
+                   qm.dgdQBank.CurrentCell = New DataGridCell(1, 1)
+                   UI.Answers.Enqueue(DialogResult.Yes)
+                   qm.btnDelete.PerformClick()
+                   Assert.Equal({"Delete selected question?", "Question deleted."}, UI.Messages)
+                   Assert.Equal({"1 1", "3 2"}, Column("SELECT QBankID || ' ' || QNo FROM QuestionBank WHERE TopicID = 1 ORDER BY QNo"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ATopicNameOfTwoSubjectsIsTakenFromThePickedOne()
+        UI.Run(Sub()
+                   Seed()
+                   UI.Exec("INSERT INTO Topic (TopicID, TopicName, SubjectID, TNo) VALUES (5, 'Forces', 2, 2)")
+                   Dim qm = OpenQM("Chemistry", "Forces")
+                   Assert.Equal("Total questions : 0", qm.dgdQBank.CaptionText)
+                   qm.btnAdd.PerformClick()
+                   qm.cboLevel.Text = "2"
+                   qm.btnSave.PerformClick()
+                   Assert.Equal({"5 2 1"}, Column("SELECT TopicID || ' ' || SubjectID || ' ' || QNo FROM QuestionBank WHERE QBankID = 5"))
+                   Assert.Equal({"0 0", "0 1"}, Column("SELECT Level1 || ' ' || Level2 FROM Topic WHERE TopicName = 'Forces' ORDER BY TopicID"))
                End Sub)
     End Sub
 
@@ -312,22 +342,26 @@ Public Class ManagerTests
     End Sub
 
     <Fact>
-    Public Sub DeletingATopicOrSubjectTakesItsQuestionsAndFigureFilesOnly()
+    Public Sub DeletingATopicOrSubjectTakesItsQuestionsAndTheirFigureCopiesOnly()
         UI.Run(Sub()
                    Seed()
-                   UI.Exec("INSERT INTO QuestionBank (QBankID, Question, Answer, TopicID, SubjectID, QLevel, Duration, Figure, QNo) VALUES (5, 'v = ?', 'd/t', 2, 1, 1, 1, 'None', 1);" &
-                           "UPDATE QuestionBank SET Figure = 'image/' || QBankID || '.jpg' WHERE QBankID IN (1, 4, 5)")
-                   For Each id In {1, 4, 5}
+                   ' Questions 2 and 5 keep a figure chosen on Add (the user's own file); question 1's copy is gone.
+                   Dim own = Jpeg(Path.Combine(Path.GetTempPath(), "quatelix-own.jpg"))
+                   UI.Exec("INSERT INTO QuestionBank (QBankID, Question, Answer, TopicID, SubjectID, QLevel, Duration, Figure, QNo) VALUES (5, 'v = ?', 'd/t', 2, 1, 1, 1, 'None', 1), (6, 'a = ?', 'dv/dt', 2, 1, 1, 1, 'None', 2);" &
+                           "UPDATE QuestionBank SET Figure = 'image/' || QBankID || '.jpg' WHERE QBankID IN (1, 3, 4, 6);" &
+                           "UPDATE QuestionBank SET Figure = '" & own & "' WHERE QBankID IN (2, 5)")
+                   For Each id In {3, 4, 6}
                        Jpeg("image/" & id & ".jpg")
                    Next
+                   File.Delete("image/1.jpg")
                    Dim tm As New frmTopicManager
                    tm.cboSubject.Text = "Physics"
                    tm.Show()
                    tm.dgdTopic.CurrentCell = New DataGridCell(1, 1)   ' Forces
                    UI.Answers.Enqueue(DialogResult.Yes)
                    tm.btnDelete.PerformClick()
-                   Assert.Equal({"4", "5"}, Column("SELECT QBankID FROM QuestionBank ORDER BY QBankID"))
-                   Assert.Equal({False, True, True}, {File.Exists("image/1.jpg"), File.Exists("image/4.jpg"), File.Exists("image/5.jpg")})
+                   Assert.Equal({"4", "5", "6"}, Column("SELECT QBankID FROM QuestionBank ORDER BY QBankID"))
+                   Assert.Equal({False, True, True, True}, {File.Exists("image/3.jpg"), File.Exists("image/4.jpg"), File.Exists("image/6.jpg"), File.Exists(own)})
                    Dim sm As New frmSubjectManager
                    sm.Show()
                    sm.dgdSubject.CurrentCell = New DataGridCell(1, 1)   ' Physics, after Chemistry
@@ -336,9 +370,9 @@ Public Class ManagerTests
                    Assert.Equal({"Chemistry"}, Column("SELECT SubjectName FROM Subject"))
                    Assert.Equal({"Acids"}, Column("SELECT TopicName FROM Topic"))
                    Assert.Equal({"4"}, Column("SELECT QBankID FROM QuestionBank"))
-                   Assert.Equal({True, False}, {File.Exists("image/4.jpg"), File.Exists("image/5.jpg")})
+                   Assert.Equal({True, False, True}, {File.Exists("image/4.jpg"), File.Exists("image/6.jpg"), File.Exists(own)})
                    Assert.Equal({"Delete selected topic?", "Topic deleted.", "Delete selected subject?", "Subject deleted."}, UI.Messages)
-                   File.Delete("image/4.jpg")
+                   File.Delete("image/4.jpg") : File.Delete(own)
                End Sub)
     End Sub
 

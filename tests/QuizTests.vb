@@ -13,11 +13,11 @@ Public Class QuizTests
 
     ' Picks Maths and the topic on the quiz setup screen and clicks Start; act drives the quiz
     ' form, which is then closed and returned.
-    Private Function TakeQuiz(ByVal topic As String, ByVal act As Action(Of QUATELIX.frmQuiz)) As QUATELIX.frmQuiz
+    Private Function TakeQuiz(ByVal topic As String, ByVal act As Action(Of QUATELIX.frmQuiz), Optional ByVal subject As String = "Maths") As QUATELIX.frmQuiz
         Dim quiz As QUATELIX.frmQuiz = Nothing
         Dim setup As New QUATELIX.frmQuizOption
         setup.Show()
-        setup.cboSubject.SelectedItem = "Maths"
+        setup.cboSubject.SelectedItem = subject
         setup.cboTopic.SelectedItem = topic
         UI.WhenShown(Of QUATELIX.frmQuiz)(Sub(f)
                                               quiz = f
@@ -97,6 +97,20 @@ Public Class QuizTests
                    Assert.Equal("  a5 |it" & ChrW(697) & "s|No answer|A8|A8", Row("SELECT group_concat(YourAnswer, '|') FROM Quiz"))
                    Assert.Equal("1,2,3,4,5,5", Row("SELECT group_concat(Attempted) FROM QuestionBank WHERE TopicID = 2"))
                    Assert.Equal("1|6|0|6", Row("SELECT Attempts, Score1, Score2, Average FROM Topic WHERE TopicID = 2"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ATopicNameOfTwoSubjectsIsTakenFromThePickedOne()
+        UI.Run(Sub()
+                   Seed()
+                   ' Physics has an Algebra too (TopicID 3), holding copies of the Sums questions.
+                   UI.Exec("INSERT INTO Subject (SubjectName) VALUES ('Physics'); INSERT INTO Topic (TopicName, SubjectID, TNo) VALUES ('Algebra', 2, 1);" &
+                           "INSERT INTO QuestionBank (Question, Answer, TopicID, SubjectID, QLevel, Attempted, Duration, Figure, QNo) " &
+                           "SELECT Question, Answer, 3, 2, QLevel, Attempted, Duration, Figure, QNo FROM QuestionBank WHERE TopicID = 2")
+                   TakeQuiz("Algebra", Sub(f) Answer(f, "A5", "", "", "", ""), "Physics")
+                   Assert.Equal("3,3,3,3,3", Row("SELECT group_concat(TopicID) FROM Quiz"))
+                   Assert.Equal("0|0|1", Row("SELECT group_concat(Attempts, '|') FROM Topic"))
                End Sub)
     End Sub
 

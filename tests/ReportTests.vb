@@ -15,12 +15,11 @@ Public Class ReportTests
         If TypeOf d Is PrintPreviewDialog Then
             Dim control = DirectCast(d, PrintPreviewDialog).PrintPreviewControl
             UI.Pump(300)
-            control.StartPage = 99 ' held to the last page there is
-            previewed = control.StartPage + 1
+            previewed = CType(GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(control), Array).Length
             d.Close()
         ElseIf d.Text = "Print" Then
             printer = d.Controls(0).Controls.OfType(Of ComboBox)().First().Text
-            d.DialogResult = DialogResult.OK
+            CType(d.AcceptButton, Button).PerformClick()
         ElseIf d.Modal Then
             d.DialogResult = DialogResult.Cancel
         End If
@@ -68,10 +67,10 @@ Public Class ReportTests
                    f.Show()
                    f.cboSubject.SelectedIndex = 0
                    f.cboTopic.SelectedIndex = 0
-                   Assert.Equal(1, PreviewedPages(f.btnPreview))
-                   Dim pages = PrintedPages(f.PrintDialog1, f.btnPrint)
                    f.btnPrintOptions.PerformClick()
                    Assert.Equal(New PrinterSettings().PrinterName, printer)
+                   Assert.Equal(1, PreviewedPages(f.btnPreview))
+                   Dim pages = PrintedPages(f.PrintDialog1, f.btnPrint)
                    Assert.Equal(1, pages.Count)
                    For Each s In {"QUATELIX Institute 2012-1 Question Manager Report", "Aina Rahman", "B031", ": Physics", ": Forces", ": Dr Lim",
                                   "|What is a newton?|1|kg m/s2|1|2| |3|", "|State Hooke's law.|2|F = kx|2|5|2|0|", "|Sign:|"}
@@ -85,7 +84,7 @@ Public Class ReportTests
     Public Sub OverallReportOfASubject()
         UI.Run(Sub()
                    UI.Exec("INSERT INTO Subject (SubjectName, Instructor) VALUES ('Physics', 'Dr Lim'), ('Chemistry', 'Dr Tan')")
-                   UI.Exec("INSERT INTO Topic (TopicName, SubjectID, Attempts, Average, Level1, Level2, TNo) VALUES ('Waves', 1, 1, 8, 2, 0, 2), ('Forces', 1, 4, 7, 3, 1, 1)")
+                   UI.Exec("INSERT INTO Topic (TopicName, SubjectID, Attempts, Average, Level1, Level2, TNo) VALUES ('Waves', 1, 1, 8, 2, 0, 2), ('Forces', 1, 4, 7, 3, 1, 1), ('Heat', 1, 2, 5, 1, 0, 3)")
                    UI.WhenShown(Of Form)(AddressOf Answer)
                    QUATELIX.My.MyProject.Forms.frmMainMenu.Show()
                    Dim f As New QUATELIX.frmReportOptions
@@ -93,12 +92,13 @@ Public Class ReportTests
                    Assert.False(f.btnPreview.Enabled)
                    f.cboSubject.SelectedIndex = 1
                    Assert.True(f.btnPrintReport.Enabled)
+                   f.btnOptions.PerformClick()
                    Assert.Equal(1, PreviewedPages(f.btnPreview))
                    Dim physics = PrintedPages(f.PrintDialog1, f.btnPrintReport).Single()
                    f.cboSubject.SelectedIndex = 0
                    Dim chemistry = PrintedPages(f.PrintDialog1, f.btnPrintReport).Single()
                    For Each s In {"QUATELIX Institute 2012-1 Overall Report", ": Physics", ": Dr Lim", "|No.|Topic|Lev. 1|Lev. 2|Att.|Avg.|",
-                                  "|Forces|1|3|1|4|7|Waves|2|2|0|1|8|", "|Score: 75%|Sign:|"}
+                                  "|Forces|1|3|1|4|7|Waves|2|2|0|1|8|Heat|3|1|0|2|5|", "|Score: 67%|Sign:|"}
                        Assert.Contains(s, physics)
                    Next
                    Assert.Contains(": Chemistry", chemistry)
