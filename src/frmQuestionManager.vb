@@ -1291,8 +1291,10 @@ Public Class frmQuestionManager
                 ' If user clicks OK
                 If (fd.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
 
-                    ' Load the image
-                    frmFigure.picFigure.Image = Image.FromFile(fd.FileName)
+                    ' Load the image, and release the one it replaces and that one's file
+                    Dim picked As Image = Image.FromFile(fd.FileName)
+                    If frmFigure.picFigure.Image IsNot Nothing Then frmFigure.picFigure.Image.Dispose()
+                    frmFigure.picFigure.Image = picked
                     ' Only the path is kept here. The file is copied on save, and only for an
                     ' edit.
                     txtFigurePath.Text = fd.FileName

@@ -371,6 +371,7 @@ Public Class frmQuizOption
             MessageBox.Show("Exception: SaveQuestion.", "Error!", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            pDbConnection.Close()
         End Try
     End Function
     'Expression for saving quiz information.
@@ -450,8 +451,8 @@ Public Class frmQuizOption
     End Sub
 
     Private Sub cboSubject_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboSubject.TextChanged
-        ' Reuses the load-time mode: Start and the topic box are disabled, and the subject text is
-        ' emptied.
+        ' Reuses the load-time mode: Start and the topic box are disabled, and typed subject text
+        ' is emptied.
         Dim Caller As String = "frmQuizOption_Load"
         SetButtons(Caller)
         SetIOBoxes(Caller)

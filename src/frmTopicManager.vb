@@ -620,9 +620,9 @@ Public Class frmTopicManager
             If txtTopic.Text = "" Then
                 txtTopic.Text = "[Please insert a topic]"
             End If
-            ' CallerFunction records whether Save follows Add or Edit. Any other value saves
-            ' nothing.
-            If CallerFunction = "btnAdd_Click" Then ' Add selected topic to Topic.
+            ' CallerFunction records whether Save follows Add or Edit. Any other value, or a
+            ' subject that GetSubjectID did not find (ID 0), saves nothing.
+            If CallerFunction = "btnAdd_Click" And SubjectID <> 0 Then ' Add selected topic to Topic.
                 MaxNo = GetMaxNo(SubjectID)
                 ' New topics always go to the end of the subject's list. Renumbering happens only
                 ' through Edit.
@@ -633,7 +633,7 @@ Public Class frmTopicManager
                 da.InsertCommand.Parameters.AddWithValue("@TopicName", txtTopic.Text)
                 da.InsertCommand.ExecuteNonQuery()
                 MessageBox.Show("New Topic added.", "Successful", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ElseIf CallerFunction = "btnEdit_Click" Then ' Edit existing topic in Topic.
+            ElseIf CallerFunction = "btnEdit_Click" And SubjectID <> 0 Then ' Edit existing topic in Topic.
                 TNo = txtNo.Text
 
                 UpdateTNo(TNo, SubjectID)

@@ -104,6 +104,16 @@ Public Class ManagerTests
                        End Sub)
                    Assert.Equal({"New Topic added.", "Selected Topic edited.", "Delete selected topic?", "Topic deleted."}, UI.Messages)
                    Assert.Equal({"1 Waves", "2 Kinematics", "3 Energy"}, Column("SELECT TNo || ' ' || TopicName FROM Topic WHERE SubjectID = 1 ORDER BY TNo"))
+                   ' A subject name typed over the handed-over one names no subject: Save stores nothing.
+                   InDialog(Of frmTopicManager)(OpenQM("Physics").btnEditTopic,
+                       Sub(f)
+                           f.cboSubject.Text = "Physic"
+                           f.btnAdd.PerformClick()
+                           f.txtTopic.Text = "Optics"
+                           f.btnSave.PerformClick()
+                       End Sub)
+                   Assert.Single(UI.Messages, "New Topic added.")
+                   Assert.Equal(4, UI.Rows("SELECT * FROM Topic").Count)
                End Sub)
     End Sub
 
