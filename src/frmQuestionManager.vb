@@ -36,28 +36,28 @@ Public Class frmQuestionManager
     ''' row matches or the query fails, a message is shown and the function falls through to return 0.
     ''' </summary>
     Private Function GetTopicID(ByVal Topic As String) As Integer
-        Dim cnPersonData As OleDbConnection = GetConnection()
+        Dim cnLookup As OleDbConnection = GetConnection()
 
         Try
             Dim strSQL As String
-            Dim daPersonData As OleDbDataAdapter
-            Dim dsPersonData As New DataSet
-            Dim tblPersonData As DataTable
+            Dim daLookup As OleDbDataAdapter
+            Dim dsLookup As New DataSet
+            Dim tblLookup As DataTable
 
             strSQL = "SELECT * FROM Topic WHERE TopicName = ? AND SubjectID IN (SELECT SubjectID FROM Subject WHERE SubjectName = ?)"
 
-            daPersonData = New OleDbDataAdapter(strSQL, cnPersonData)
-            daPersonData.SelectCommand.Parameters.AddWithValue("@TopicName", cboTopic.Text)
-            daPersonData.SelectCommand.Parameters.AddWithValue("@SubjectName", cboSubject.Text)
+            daLookup = New OleDbDataAdapter(strSQL, cnLookup)
+            daLookup.SelectCommand.Parameters.AddWithValue("@TopicName", cboTopic.Text)
+            daLookup.SelectCommand.Parameters.AddWithValue("@SubjectName", cboSubject.Text)
 
             Try
-                daPersonData.Fill(dsPersonData, Topic)
+                daLookup.Fill(dsLookup, Topic)
 
-                tblPersonData = dsPersonData.Tables(0)
+                tblLookup = dsLookup.Tables(0)
 
                 'and check data
-                If tblPersonData.Rows.Count <> 0 Then
-                    Return tblPersonData.Rows(0)(0)
+                If tblLookup.Rows.Count <> 0 Then
+                    Return tblLookup.Rows(0)(0)
                 Else
                     MessageBox.Show("ID for Topic does not exist. Please check.", "Attention!", _
                         MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -67,11 +67,11 @@ Public Class frmQuestionManager
                 MessageBox.Show("getTopicID() Exception", "Error!", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                daPersonData.Dispose()
+                daLookup.Dispose()
             End Try
         Finally
-            cnPersonData.Close()
-            cnPersonData.Dispose()
+            cnLookup.Close()
+            cnLookup.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -79,28 +79,28 @@ Public Class frmQuestionManager
     ''' or 0 after a message when nothing is found.
     ''' </summary>
     Private Function GetSubjectID(ByVal Subject As String) As Integer
-        Dim cnPersonData As OleDbConnection = GetConnection()
+        Dim cnLookup As OleDbConnection = GetConnection()
 
         Try
             Dim strSQL As String
-            Dim daPersonData As OleDbDataAdapter
-            Dim dsPersonData As New DataSet
-            Dim tblPersonData As DataTable
+            Dim daLookup As OleDbDataAdapter
+            Dim dsLookup As New DataSet
+            Dim tblLookup As DataTable
 
             strSQL = "SELECT * FROM Subject WHERE SubjectName = ?"
 
-            daPersonData = New OleDbDataAdapter(strSQL, cnPersonData)
-            daPersonData.SelectCommand.Parameters.AddWithValue("@SubjectName", cboSubject.Text)
+            daLookup = New OleDbDataAdapter(strSQL, cnLookup)
+            daLookup.SelectCommand.Parameters.AddWithValue("@SubjectName", cboSubject.Text)
 
             Try
-                daPersonData.Fill(dsPersonData, Subject)
+                daLookup.Fill(dsLookup, Subject)
 
                 'A datatable to manipulate the fields value
-                tblPersonData = dsPersonData.Tables(0)
+                tblLookup = dsLookup.Tables(0)
 
                 'and check data
-                If tblPersonData.Rows.Count <> 0 Then
-                    Return tblPersonData.Rows(0)(0)
+                If tblLookup.Rows.Count <> 0 Then
+                    Return tblLookup.Rows(0)(0)
                 Else
                     MessageBox.Show("ID for Subject does not exist. Please check.", "Attention!", _
                         MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -110,11 +110,11 @@ Public Class frmQuestionManager
                 MessageBox.Show("getSubjectID() Exception", "Error!", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                daPersonData.Dispose()
+                daLookup.Dispose()
             End Try
         Finally
-            cnPersonData.Close()
-            cnPersonData.Dispose()
+            cnLookup.Close()
+            cnLookup.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -122,29 +122,29 @@ Public Class frmQuestionManager
     ''' no row matches. It is also called while drawing the printed report.
     ''' </summary>
     Private Function GetInstructor(ByVal Subject As String) As String
-        Dim cnPersonData As OleDbConnection = GetConnection()
+        Dim cnLookup As OleDbConnection = GetConnection()
         Dim Instructr As String = ""
 
         Try
             Dim strSQL As String
-            Dim daPersonData As OleDbDataAdapter
-            Dim dsPersonData As New DataSet
-            Dim tblPersonData As DataTable
+            Dim daLookup As OleDbDataAdapter
+            Dim dsLookup As New DataSet
+            Dim tblLookup As DataTable
 
             strSQL = "SELECT * FROM Subject WHERE SubjectName = ?"
 
-            daPersonData = New OleDbDataAdapter(strSQL, cnPersonData)
-            daPersonData.SelectCommand.Parameters.AddWithValue("@SubjectName", cboSubject.Text)
+            daLookup = New OleDbDataAdapter(strSQL, cnLookup)
+            daLookup.SelectCommand.Parameters.AddWithValue("@SubjectName", cboSubject.Text)
 
             Try
-                daPersonData.Fill(dsPersonData, Subject)
+                daLookup.Fill(dsLookup, Subject)
 
                 'A datatable to manipulate the fields value
-                tblPersonData = dsPersonData.Tables(0)
+                tblLookup = dsLookup.Tables(0)
 
                 'and check data
-                If tblPersonData.Rows.Count <> 0 Then
-                    Instructr = tblPersonData.Rows(0)(2)
+                If tblLookup.Rows.Count <> 0 Then
+                    Instructr = tblLookup.Rows(0)(2)
                 Else
                     MessageBox.Show("ID for Subject does not exist. Please check.", "Attention!", _
                         MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -154,11 +154,11 @@ Public Class frmQuestionManager
                 MessageBox.Show("getSubjectID() Exception", "Error!", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                daPersonData.Dispose()
+                daLookup.Dispose()
             End Try
         Finally
-            cnPersonData.Close()
-            cnPersonData.Dispose()
+            cnLookup.Close()
+            cnLookup.Dispose()
         End Try
         Return Instructr
     End Function
@@ -187,11 +187,11 @@ Public Class frmQuestionManager
     ''' cleared first, so reloading does not duplicate entries.
     ''' </summary>
     Private Function LoadCboSubject()
-        Dim cnStockData As OleDbConnection = GetConnection()
+        Dim cnData As OleDbConnection = GetConnection()
         Dim strSQL, sTableName, sFieldName As String
-        Dim daStockData As OleDbDataAdapter
-        Dim dsStockData As New DataSet
-        Dim tblStockData As DataTable
+        Dim daData As OleDbDataAdapter
+        Dim dsData As New DataSet
+        Dim tblData As DataTable
 
         sTableName = "Subject"
         sFieldName = "SubjectName"
@@ -201,15 +201,15 @@ Public Class frmQuestionManager
         cboSubject.Items.Clear()
 
         Try
-            daStockData = New OleDbDataAdapter(strSQL, cnStockData)
+            daData = New OleDbDataAdapter(strSQL, cnData)
 
             Try
-                daStockData.Fill(dsStockData, sTableName)
-                tblStockData = dsStockData.Tables(0)
+                daData.Fill(dsData, sTableName)
+                tblData = dsData.Tables(0)
 
-                If Not tblStockData.Rows.Count = 0 Then
-                    For i As Integer = 0 To tblStockData.Rows.Count - 1
-                        cboSubject.Items.Add(tblStockData.Rows(i)(1))
+                If Not tblData.Rows.Count = 0 Then
+                    For i As Integer = 0 To tblData.Rows.Count - 1
+                        cboSubject.Items.Add(tblData.Rows(i)(1))
                     Next
                 End If
 
@@ -217,14 +217,14 @@ Public Class frmQuestionManager
                 MessageBox.Show("Exception: LoadCbo (1).", "Error!", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                daStockData.Dispose()
+                daData.Dispose()
             End Try
         Catch oExcpt As Exception
             MessageBox.Show("Exception: LoadCbo (2).", "Error!", _
             MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        cnStockData.Close()
-        cnStockData.Dispose()
+        cnData.Close()
+        cnData.Dispose()
     End Function
     ''' <summary>
     ''' Fills cboTopic with the topics of the selected subject in TNo order, column 1 being the
@@ -232,11 +232,11 @@ Public Class frmQuestionManager
     ''' 0.
     ''' </summary>
     Private Function LoadCboTopic()
-        Dim cnStockData As OleDbConnection = GetConnection()
+        Dim cnData As OleDbConnection = GetConnection()
         Dim strSQL, sTableName, sFieldName As String
-        Dim daStockData As OleDbDataAdapter
-        Dim dsStockData As New DataSet
-        Dim tblStockData As DataTable
+        Dim daData As OleDbDataAdapter
+        Dim dsData As New DataSet
+        Dim tblData As DataTable
         Dim SubID As Integer
 
         sTableName = "Topic"
@@ -249,15 +249,15 @@ Public Class frmQuestionManager
         cboTopic.Items.Clear()
 
         Try
-            daStockData = New OleDbDataAdapter(strSQL, cnStockData)
+            daData = New OleDbDataAdapter(strSQL, cnData)
 
             Try
-                daStockData.Fill(dsStockData, sTableName)
-                tblStockData = dsStockData.Tables(0)
+                daData.Fill(dsData, sTableName)
+                tblData = dsData.Tables(0)
 
-                If Not tblStockData.Rows.Count = 0 Then
-                    For i As Integer = 0 To tblStockData.Rows.Count - 1
-                        cboTopic.Items.Add(tblStockData.Rows(i)(1))
+                If Not tblData.Rows.Count = 0 Then
+                    For i As Integer = 0 To tblData.Rows.Count - 1
+                        cboTopic.Items.Add(tblData.Rows(i)(1))
                     Next
                 Else
                     cboTopic.Items.Clear()
@@ -267,26 +267,26 @@ Public Class frmQuestionManager
                 MessageBox.Show("Exception: LoadCbo (1).", "Error!", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                daStockData.Dispose()
+                daData.Dispose()
             End Try
         Catch oExcpt As Exception
             MessageBox.Show("Exception: LoadCbo (2).", "Error!", _
             MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        cnStockData.Close()
-        cnStockData.Dispose()
+        cnData.Close()
+        cnData.Dispose()
     End Function
     ''' <summary>
     ''' Binds the grid to the QuestionBank rows whose SubjectID is 0, giving headers and a count
     ''' while no topic is selected. This style has no Figure column; LoadDatagrid adds one.
     ''' </summary>
     Private Function ClearDataGrid()
-        Dim cnAttends As OleDbConnection = GetConnection()
+        Dim cnQBank As OleDbConnection = GetConnection()
         Dim strSQL, sTableName As String
-        Dim daAttends As OleDbDataAdapter
-        Dim dsAttends As New DataSet
-        Dim tblAttends As DataTable
-        Dim tsAttendance As New DataGridTableStyle
+        Dim daQBank As OleDbDataAdapter
+        Dim dsQBank As New DataSet
+        Dim tblQBank As DataTable
+        Dim tsQBank As New DataGridTableStyle
         Dim tcName As DataGridTextBoxColumn
         tcName = New DataGridTextBoxColumn
 
@@ -294,18 +294,18 @@ Public Class frmQuestionManager
         strSQL = "SELECT * FROM " & sTableName & " WHERE SubjectID = 0"
 
         Try
-            daAttends = New OleDbDataAdapter(strSQL, cnAttends)
+            daQBank = New OleDbDataAdapter(strSQL, cnQBank)
 
             Try
-                daAttends.Fill(dsAttends, sTableName)
-                tblAttends = dsAttends.Tables(0)
+                daQBank.Fill(dsQBank, sTableName)
+                tblQBank = dsQBank.Tables(0)
 
-                dgdQBank.SetDataBinding(dsAttends, sTableName)
+                dgdQBank.SetDataBinding(dsQBank, sTableName)
 
-                Dim iTotalItem As Integer = tblAttends.Rows.Count
+                Dim iTotalItem As Integer = tblQBank.Rows.Count
                 dgdQBank.CaptionText = "Total questions : " & iTotalItem
 
-                tsAttendance.MappingName = sTableName
+                tsQBank.MappingName = sTableName
 
                 tcName = New DataGridTextBoxColumn
                 tcName.MappingName = "QBankID"
@@ -313,55 +313,55 @@ Public Class frmQuestionManager
                 ' Width 0 hides QBankID while keeping it in the grid, where
                 ' dgdQBank_CurrentCellChanged reads it.
                 tcName.Width = 0
-                tsAttendance.GridColumnStyles.Add(tcName)
+                tsQBank.GridColumnStyles.Add(tcName)
 
                 tcName = New DataGridTextBoxColumn
                 tcName.MappingName = "QNo"
                 tcName.HeaderText = "No"
                 tcName.Width = 60
-                tsAttendance.GridColumnStyles.Add(tcName)
+                tsQBank.GridColumnStyles.Add(tcName)
 
                 tcName = New DataGridTextBoxColumn
                 tcName.MappingName = "Question"
                 tcName.HeaderText = "Question"
                 tcName.Width = 210
-                tsAttendance.GridColumnStyles.Add(tcName)
+                tsQBank.GridColumnStyles.Add(tcName)
 
                 tcName = New DataGridTextBoxColumn
                 tcName.MappingName = "Answer"
                 tcName.HeaderText = "Answer"
                 tcName.Width = 210
-                tsAttendance.GridColumnStyles.Add(tcName)
+                tsQBank.GridColumnStyles.Add(tcName)
 
                 tcName = New DataGridTextBoxColumn
                 tcName.MappingName = "QLevel"
                 tcName.HeaderText = "Level"
                 tcName.Width = 50
-                tsAttendance.GridColumnStyles.Add(tcName)
+                tsQBank.GridColumnStyles.Add(tcName)
 
                 tcName = New DataGridTextBoxColumn
                 tcName.MappingName = "Duration"
                 tcName.HeaderText = "Duration"
                 tcName.Width = 68
-                tsAttendance.GridColumnStyles.Add(tcName)
+                tsQBank.GridColumnStyles.Add(tcName)
 
                 dgdQBank.TableStyles.Clear()
-                dgdQBank.TableStyles.Add(tsAttendance)
+                dgdQBank.TableStyles.Add(tsQBank)
 
             Catch oExcpt As Exception
                 MessageBox.Show("Exception: ClearDataGrid (1).", "Error!", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             Finally
-                daAttends.Dispose()
+                daQBank.Dispose()
             End Try
         Catch oExcpt As Exception
             MessageBox.Show("Exception: ClearDataGrid (2).", "Error!", _
                  MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
-        cnAttends.Close()
-        cnAttends.Dispose()
+        cnQBank.Close()
+        cnQBank.Dispose()
     End Function
     ''' <summary>
     ''' Shows the questions of the selected topic ordered by QNo. The column styles are replaced
@@ -369,12 +369,12 @@ Public Class frmQuestionManager
     ''' are disabled, since the report would list nothing.
     ''' </summary>
     Private Function LoadDatagrid()
-        Dim cnAttends As OleDbConnection = GetConnection()
+        Dim cnQBank As OleDbConnection = GetConnection()
         Dim strSQL, sTableName, sWorksheet As String
-        Dim daAttends As OleDbDataAdapter
-        Dim dsAttends As New DataSet
-        Dim tblAttends As DataTable
-        Dim tsAttendance As New DataGridTableStyle
+        Dim daQBank As OleDbDataAdapter
+        Dim dsQBank As New DataSet
+        Dim tblQBank As DataTable
+        Dim tsQBank As New DataGridTableStyle
         Dim tcName As DataGridTextBoxColumn
         tcName = New DataGridTextBoxColumn
 
@@ -388,58 +388,58 @@ Public Class frmQuestionManager
         strSQL = "SELECT * FROM " & sTableName & " WHERE TopicID = " & topicID & " ORDER BY QNo"
 
         Try
-            daAttends = New OleDbDataAdapter(strSQL, cnAttends)
+            daQBank = New OleDbDataAdapter(strSQL, cnQBank)
 
             Try
-                daAttends.Fill(dsAttends, sTableName)
-                tblAttends = dsAttends.Tables(0)
+                daQBank.Fill(dsQBank, sTableName)
+                tblQBank = dsQBank.Tables(0)
 
-                dgdQBank.SetDataBinding(dsAttends, sTableName)
+                dgdQBank.SetDataBinding(dsQBank, sTableName)
 
-                Dim iTotalItem As Integer = tblAttends.Rows.Count
+                Dim iTotalItem As Integer = tblQBank.Rows.Count
                 dgdQBank.CaptionText = "Total questions : " & iTotalItem
 
-                If Not tblAttends.Rows.Count = 0 Then
+                If Not tblQBank.Rows.Count = 0 Then
                     btnPrint.Enabled = True
                     btnPreview.Enabled = True
                     btnPrintOptions.Enabled = True
-                    tsAttendance.MappingName = sTableName
+                    tsQBank.MappingName = sTableName
 
                     tcName = New DataGridTextBoxColumn
                     tcName.MappingName = "QBankID"
                     tcName.HeaderText = "QBankID"
                     tcName.Width = 0
-                    tsAttendance.GridColumnStyles.Add(tcName)
+                    tsQBank.GridColumnStyles.Add(tcName)
 
                     tcName = New DataGridTextBoxColumn
                     tcName.MappingName = "QNo"
                     tcName.HeaderText = "No"
                     tcName.Width = 60
-                    tsAttendance.GridColumnStyles.Add(tcName)
+                    tsQBank.GridColumnStyles.Add(tcName)
 
                     tcName = New DataGridTextBoxColumn
                     tcName.MappingName = "Question"
                     tcName.HeaderText = "Question"
                     tcName.Width = 210
-                    tsAttendance.GridColumnStyles.Add(tcName)
+                    tsQBank.GridColumnStyles.Add(tcName)
 
                     tcName = New DataGridTextBoxColumn
                     tcName.MappingName = "Answer"
                     tcName.HeaderText = "Answer"
                     tcName.Width = 210
-                    tsAttendance.GridColumnStyles.Add(tcName)
+                    tsQBank.GridColumnStyles.Add(tcName)
 
                     tcName = New DataGridTextBoxColumn
                     tcName.MappingName = "QLevel"
                     tcName.HeaderText = "Level"
                     tcName.Width = 50
-                    tsAttendance.GridColumnStyles.Add(tcName)
+                    tsQBank.GridColumnStyles.Add(tcName)
 
                     tcName = New DataGridTextBoxColumn
                     tcName.MappingName = "Duration"
                     tcName.HeaderText = "Duration"
                     tcName.Width = 68
-                    tsAttendance.GridColumnStyles.Add(tcName)
+                    tsQBank.GridColumnStyles.Add(tcName)
 
                     tcName = New DataGridTextBoxColumn
                     tcName.MappingName = "Figure"
@@ -447,10 +447,10 @@ Public Class frmQuestionManager
                     ' Figure is hidden the same way as QBankID; its value feeds txtFigurePath when
                     ' a row is picked.
                     tcName.Width = 0
-                    tsAttendance.GridColumnStyles.Add(tcName)
+                    tsQBank.GridColumnStyles.Add(tcName)
 
                     dgdQBank.TableStyles.Clear()
-                    dgdQBank.TableStyles.Add(tsAttendance)
+                    dgdQBank.TableStyles.Add(tsQBank)
                 Else
                     btnPrint.Enabled = False
                     btnPreview.Enabled = False
@@ -462,39 +462,39 @@ Public Class frmQuestionManager
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             Finally
-                daAttends.Dispose()
+                daQBank.Dispose()
             End Try
         Catch oExcpt As Exception
             MessageBox.Show("Exception: LoadDatagrid (2).", "Error!", _
                  MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
-        cnAttends.Close()
-        cnAttends.Dispose()
+        cnQBank.Close()
+        cnQBank.Dispose()
     End Function
     ''' <summary>
     ''' Counts the level-1 questions of topic TID. On error it shows a message and returns Nothing,
     ''' which the caller receives as 0.
     ''' </summary>
     Private Function UpdateTotalItemAccordLevel1(ByVal TID As Integer)
-        Dim cnPersonData As OleDbConnection = GetConnection()
+        Dim cnLookup As OleDbConnection = GetConnection()
 
         Try
             Dim strSQL As String
-            Dim daPersonData As OleDbDataAdapter
-            Dim dsPersonData As New DataSet
-            Dim tblPersonData As DataTable
+            Dim daLookup As OleDbDataAdapter
+            Dim dsLookup As New DataSet
+            Dim tblLookup As DataTable
 
             strSQL = "SELECT * FROM QuestionBank WHERE TopicID = " & TID & " AND QLevel = 1"
-            daPersonData = New OleDbDataAdapter(strSQL, cnPersonData)
+            daLookup = New OleDbDataAdapter(strSQL, cnLookup)
 
             Try
-                daPersonData.Fill(dsPersonData, "QuestionBank")
+                daLookup.Fill(dsLookup, "QuestionBank")
 
-                tblPersonData = dsPersonData.Tables(0)
+                tblLookup = dsLookup.Tables(0)
 
-                If tblPersonData.Rows.Count <> 0 Then
-                    Return tblPersonData.Rows.Count
+                If tblLookup.Rows.Count <> 0 Then
+                    Return tblLookup.Rows.Count
                 Else
                     Return 0
                 End If
@@ -503,35 +503,35 @@ Public Class frmQuestionManager
                 MessageBox.Show("UpdateTotalItemAccordLevel1() Exception", "Error!", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                daPersonData.Dispose()
+                daLookup.Dispose()
             End Try
         Finally
-            cnPersonData.Close()
-            cnPersonData.Dispose()
+            cnLookup.Close()
+            cnLookup.Dispose()
         End Try
     End Function
     ''' <summary>
     ''' Same count for level 2.
     ''' </summary>
     Private Function UpdateTotalItemAccordLevel2(ByVal TID As Integer)
-        Dim cnPersonData As OleDbConnection = GetConnection()
+        Dim cnLookup As OleDbConnection = GetConnection()
 
         Try
             Dim strSQL As String
-            Dim daPersonData As OleDbDataAdapter
-            Dim dsPersonData As New DataSet
-            Dim tblPersonData As DataTable
+            Dim daLookup As OleDbDataAdapter
+            Dim dsLookup As New DataSet
+            Dim tblLookup As DataTable
 
             strSQL = "SELECT * FROM QuestionBank WHERE TopicID = " & TID & " AND QLevel = 2"
-            daPersonData = New OleDbDataAdapter(strSQL, cnPersonData)
+            daLookup = New OleDbDataAdapter(strSQL, cnLookup)
 
             Try
-                daPersonData.Fill(dsPersonData, "QuestionBank")
+                daLookup.Fill(dsLookup, "QuestionBank")
 
-                tblPersonData = dsPersonData.Tables(0)
+                tblLookup = dsLookup.Tables(0)
 
-                If tblPersonData.Rows.Count <> 0 Then
-                    Return tblPersonData.Rows.Count
+                If tblLookup.Rows.Count <> 0 Then
+                    Return tblLookup.Rows.Count
                 Else
                     Return 0
                 End If
@@ -540,11 +540,11 @@ Public Class frmQuestionManager
                 MessageBox.Show("UpdateTotalItemAccordLevel2() Exception", "Error!", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                daPersonData.Dispose()
+                daLookup.Dispose()
             End Try
         Finally
-            cnPersonData.Close()
-            cnPersonData.Dispose()
+            cnLookup.Close()
+            cnLookup.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -907,8 +907,8 @@ Public Class frmQuestionManager
     ''' numbers down and recount the topic's levels.
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim cnStockData As OleDbConnection = GetConnection()
-        Dim daStockData As New OleDbDataAdapter
+        Dim cnData As OleDbConnection = GetConnection()
+        Dim daData As New OleDbDataAdapter
         Dim sTableName As String = "QuestionBank"
         Dim strSQL As String = ""
         Dim Deleted, TopID As Integer
@@ -917,10 +917,10 @@ Public Class frmQuestionManager
                 ' Read before the grid reloads. A non-numeric value throws here, before anything
                 ' is deleted.
                 Deleted = txtNo.Text
-                cnStockData.Open()
+                cnData.Open()
                 strSQL = "DELETE FROM " & sTableName & " WHERE QBankID = " & currID
-                daStockData.DeleteCommand = New OleDbCommand(strSQL, cnStockData)
-                daStockData.DeleteCommand.ExecuteNonQuery()
+                daData.DeleteCommand = New OleDbCommand(strSQL, cnData)
+                daData.DeleteCommand.ExecuteNonQuery()
 
                 ' When Q selected previously(indicate by QNo=N) is deleted, other Qs with QNo N+1 onwards
                 ' update QNo to QNo-1
@@ -932,8 +932,8 @@ Public Class frmQuestionManager
                 TopID = GetTopicID(cboTopic.Text)
                 UpdateQNoAfterDelete(Deleted, TopID)
                 strSQL = "UPDATE Topic SET Level1 = " & CInt(UpdateTotalItemAccordLevel1(TopID)) & ", Level2 = " & CInt(UpdateTotalItemAccordLevel2(TopID)) & " WHERE TopicID = " & TopID
-                daStockData.DeleteCommand = New OleDbCommand(strSQL, cnStockData)
-                daStockData.DeleteCommand.ExecuteNonQuery()
+                daData.DeleteCommand = New OleDbCommand(strSQL, cnData)
+                daData.DeleteCommand.ExecuteNonQuery()
                 MessageBox.Show("Question deleted.", "Successful", _
                 MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -941,7 +941,7 @@ Public Class frmQuestionManager
             MessageBox.Show("Exception: btnDelete_Click()", "Error", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cnStockData.Close()
+            cnData.Close()
         End Try
 
         CallerFunction = "btnDelete_Click"
@@ -950,8 +950,8 @@ Public Class frmQuestionManager
         SetIOBoxes(CallerFunction)
     End Sub
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        Dim cnStockData As OleDbConnection = GetConnection()
-        Dim daStockData As New OleDbDataAdapter
+        Dim cnData As OleDbConnection = GetConnection()
+        Dim daData As New OleDbDataAdapter
         Dim sTableName As String = "QuestionBank"
         Dim MaxNo, QNo As Integer
         Dim strSQL As String = ""
@@ -963,7 +963,7 @@ Public Class frmQuestionManager
             Dim newdir As String
             ' This connection carries the insert or update and the Topic counter update. The ID
             ' and count helpers open their own connections.
-            cnStockData.Open()
+            cnData.Open()
             sID = GetSubjectID(cboSubject.Text)
             If cboTopic.Text <> "" Then
                 tID = GetTopicID(cboTopic.Text)
@@ -1006,13 +1006,13 @@ Public Class frmQuestionManager
                     ' below must therefore stay in the order Question, Answer, QLevel, Duration,
                     ' Figure. Attempted always starts at 0.
                     strSQL = "INSERT INTO " & sTableName & " (Question, Answer, TopicID, SubjectID, QLevel, Attempted, Duration, Figure, QNo) VALUES (?, ?, " & tID & ", " & sID & ", ?, " & 0 & ", ?, ?, " & QNo & ")"
-                    daStockData.InsertCommand = New OleDbCommand(strSQL, cnStockData)
-                    daStockData.InsertCommand.Parameters.AddWithValue("@Question", txtQuestion.Text)
-                    daStockData.InsertCommand.Parameters.AddWithValue("@Answer", txtAnswer.Text)
-                    daStockData.InsertCommand.Parameters.AddWithValue("@QLevel", cboLevel.Text)
-                    daStockData.InsertCommand.Parameters.AddWithValue("@Duration", txtDuration.Text)
-                    daStockData.InsertCommand.Parameters.AddWithValue("@Figure", txtFigurePath.Text)
-                    daStockData.InsertCommand.ExecuteNonQuery()
+                    daData.InsertCommand = New OleDbCommand(strSQL, cnData)
+                    daData.InsertCommand.Parameters.AddWithValue("@Question", txtQuestion.Text)
+                    daData.InsertCommand.Parameters.AddWithValue("@Answer", txtAnswer.Text)
+                    daData.InsertCommand.Parameters.AddWithValue("@QLevel", cboLevel.Text)
+                    daData.InsertCommand.Parameters.AddWithValue("@Duration", txtDuration.Text)
+                    daData.InsertCommand.Parameters.AddWithValue("@Figure", txtFigurePath.Text)
+                    daData.InsertCommand.ExecuteNonQuery()
                     MessageBox.Show("New Question added.", "Successful", _
                     MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -1042,13 +1042,13 @@ Public Class frmQuestionManager
                     ' Same positional binding as the insert: five values in the order of the ?
                     ' markers.
                     strSQL = "UPDATE " & sTableName & " SET Question = ?, Answer = ?, TopicID = " & tID & ", SubjectID = " & sID & ", QLevel = ?, Duration = ?, Figure = ?, QNo = " & QNo & " WHERE QBankID = " & currID
-                    daStockData.InsertCommand = New OleDbCommand(strSQL, cnStockData)
-                    daStockData.InsertCommand.Parameters.AddWithValue("@Question", txtQuestion.Text)
-                    daStockData.InsertCommand.Parameters.AddWithValue("@Answer", txtAnswer.Text)
-                    daStockData.InsertCommand.Parameters.AddWithValue("@QLevel", cboLevel.Text)
-                    daStockData.InsertCommand.Parameters.AddWithValue("@Duration", txtDuration.Text)
-                    daStockData.InsertCommand.Parameters.AddWithValue("@Figure", txtFigurePath.Text)
-                    daStockData.InsertCommand.ExecuteNonQuery()
+                    daData.InsertCommand = New OleDbCommand(strSQL, cnData)
+                    daData.InsertCommand.Parameters.AddWithValue("@Question", txtQuestion.Text)
+                    daData.InsertCommand.Parameters.AddWithValue("@Answer", txtAnswer.Text)
+                    daData.InsertCommand.Parameters.AddWithValue("@QLevel", cboLevel.Text)
+                    daData.InsertCommand.Parameters.AddWithValue("@Duration", txtDuration.Text)
+                    daData.InsertCommand.Parameters.AddWithValue("@Figure", txtFigurePath.Text)
+                    daData.InsertCommand.ExecuteNonQuery()
                     MessageBox.Show("Selected Question edited.", "Successful", _
                     MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
@@ -1063,8 +1063,8 @@ Public Class frmQuestionManager
                 l2 = UpdateTotalItemAccordLevel2(tID)
 
                 strSQL = "UPDATE Topic SET Level1 = " & l1 & ", Level2 = " & l2 & " WHERE TopicID = " & tID
-                daStockData.InsertCommand = New OleDbCommand(strSQL, cnStockData)
-                daStockData.InsertCommand.ExecuteNonQuery()
+                daData.InsertCommand = New OleDbCommand(strSQL, cnData)
+                daData.InsertCommand.ExecuteNonQuery()
             Else
                 MessageBox.Show("Please select a topic first.", "Attention", _
                     MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -1073,9 +1073,9 @@ Public Class frmQuestionManager
             MessageBox.Show("Exception: btnSave_Click()", "Error", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cnStockData.Close()
-            daStockData.Dispose()
-            cnStockData.Dispose()
+            cnData.Close()
+            daData.Dispose()
+            cnData.Dispose()
         End Try
 
         ' The cancel state is set while txtQuestion still holds the saved text, so SetButtons
@@ -1315,27 +1315,27 @@ Public Class frmQuestionManager
                     MessageBox.Show("Image not found!", "Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     btnFigure.Text = "None"
 
-                    Dim cnStockData As OleDbConnection = GetConnection()
-                    Dim daStockData As New OleDbDataAdapter
+                    Dim cnData As OleDbConnection = GetConnection()
+                    Dim daData As New OleDbDataAdapter
                     Dim sTableName As String = "QuestionBank"
                     Dim strSQL As String = ""
                     Try
-                        cnStockData.Open()
+                        cnData.Open()
 
                         txtFigurePath.Text = "None"
                         ' None is the same marker tested throughout for a question without a
                         ' figure.
                         strSQL = "UPDATE " & sTableName & " SET Figure = '" & txtFigurePath.Text & "' WHERE QBankID = " & currID
-                        daStockData.InsertCommand = New OleDbCommand(strSQL, cnStockData)
-                        daStockData.InsertCommand.ExecuteNonQuery()
+                        daData.InsertCommand = New OleDbCommand(strSQL, cnData)
+                        daData.InsertCommand.ExecuteNonQuery()
 
                     Catch oExcpt As Exception
                         MessageBox.Show("Exception: btnFigure_Click()", "Error", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Finally
-                        cnStockData.Close()
-                        daStockData.Dispose()
-                        cnStockData.Dispose()
+                        cnData.Close()
+                        daData.Dispose()
+                        cnData.Dispose()
                     End Try
                     'call questionmanager update the setiobox and datagrid
                     CallerFunction = "btnSave_Click"
@@ -1750,9 +1750,9 @@ Public Class frmQuestionManager
             printonce1 = printonce1 + 1
             printonce2 = 1
         End If
-        Dim cnStockData As OleDbConnection = GetConnection()
-        Dim daStockData As OleDbDataAdapter
-        Dim dsStockData As New DataSet
+        Dim cnData As OleDbConnection = GetConnection()
+        Dim daData As OleDbDataAdapter
+        Dim dsData As New DataSet
         Dim sTableName As String
         Dim strSQL As String
         sTableName = "QuestionBank"
@@ -1765,9 +1765,9 @@ Public Class frmQuestionManager
         strSQL = "SELECT * FROM " & sTableName & " WHERE TopicID = " & topicID & " ORDER BY QNo"
         Try
             If printonce3 = 0 Then
-                daStockData = New OleDbDataAdapter(strSQL, cnStockData)
-                daStockData.Fill(dsStockData, sTableName)
-                printTable = dsStockData.Tables(0)
+                daData = New OleDbDataAdapter(strSQL, cnData)
+                daData.Fill(dsData, sTableName)
+                printTable = dsData.Tables(0)
                 iLoadQuestionEnd = printTable.Rows.Count
                 printonce3 = 1
             End If
@@ -1992,8 +1992,8 @@ Public Class frmQuestionManager
             End If
         Catch oExcpt As Exception
         End Try
-        cnStockData.Close()
-        cnStockData.Dispose()
+        cnData.Close()
+        cnData.Dispose()
 
         ' Another page is requested only while pagebalance is positive, and each page consumes one
         ' request.
