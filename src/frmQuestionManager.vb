@@ -370,7 +370,7 @@ Public Class frmQuestionManager
     ''' </summary>
     Private Function LoadDatagrid()
         Dim cnQBank As OleDbConnection = GetConnection()
-        Dim strSQL, sTableName, sWorksheet As String
+        Dim strSQL, sTableName As String
         Dim daQBank As OleDbDataAdapter
         Dim dsQBank As New DataSet
         Dim tblQBank As DataTable
@@ -381,7 +381,6 @@ Public Class frmQuestionManager
         Dim topicID As Integer
 
         sTableName = "QuestionBank"
-        sWorksheet = "QBankID"
 
         topicID = GetTopicID(cboTopic.Text)
 

@@ -535,7 +535,7 @@ Public Class frmReportOptions
             printArea.Height = rowSize.Height 'print single row
             e.Graphics.DrawString(pageHead, headerfont, Brushes.Black, printArea, strFormat)
             'Continue with data
-            pageHead = ": " & CType(Me.cboSubject.Text, String)
+            pageHead = ": " & Me.cboSubject.Text
             printArea.X = xPos + 60
             printArea.Width = TableWidth - rowSize.Width 'change print area to data width.
             e.Graphics.DrawString(pageHead, headerfont, Brushes.Black, printArea, strFormat)
@@ -551,7 +551,7 @@ Public Class frmReportOptions
             printArea.Height = rowSize.Height 'print single row
             e.Graphics.DrawString(pageHead, headerfont, Brushes.Black, printArea, strFormat)
             'Continue with data
-            pageHead = ": " & CType(Me.GetInstructor(Me.cboSubject.Text), String)
+            pageHead = ": " & Me.GetInstructor(Me.cboSubject.Text)
             printArea.X = xPos + 60
             printArea.Width = TableWidth - rowSize.Width 'change print area to data width.
             e.Graphics.DrawString(pageHead, headerfont, Brushes.Black, printArea, strFormat)
@@ -963,7 +963,7 @@ Public Class frmReportOptions
 
                     ' TotalAverage is a field and is reset only in BeginPrint, so it accumulates
                     ' over every row on every page of the job. The score needs that total.
-                    TotalAverage += CType(dtTopic.Rows(iLoadQuestion)(9), String)
+                    TotalAverage += dtTopic.Rows(iLoadQuestion)(9)
 
                     texterRect.Width = AverageCol.Width - 10
                     texterRect.X = xPos + TNoCol.Width + textCol.Width + Level1Col.Width + Level2Col.Width + AttemptsCol.Width + 5
