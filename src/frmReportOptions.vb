@@ -589,7 +589,7 @@ Public Class frmReportOptions
             ' ROW TWO (Topic area)
             ' ===================
             xCol += TNoCol.Width
-            tableHeadRect.X = xCol + 5
+            tableHeadRect.X = xCol + topicPadding
             tableHeadRect.Width = textCol.Width
             pageHead = "Topic"
             texterRect.X = tableHeadRect.X
@@ -753,7 +753,7 @@ Public Class frmReportOptions
                     ' ROW TWO (Topic area)
                     ' ===================
                     xCol += TNoCol.Width
-                    tableHeadRect.X = xCol + 5
+                    tableHeadRect.X = xCol + topicPadding
                     tableHeadRect.Width = textCol.Width
                     pageHead = "Topic"
                     texterRect.X = tableHeadRect.X
